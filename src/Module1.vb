@@ -73,6 +73,7 @@ Module Module1
     Public modLogoSolo As String
     'Paths Del Proyecto Sierra Net
     Public modSierraNet As String
+    Public modWelneNor As String
     'Para El Uso Del Grupo
     Public mGpo As String
     'Para Las Claves De Activacion

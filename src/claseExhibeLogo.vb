@@ -8,6 +8,7 @@ Public Class claseExhibeLogo
     Public clase_imgLogoS As System.Drawing.Image
     Public clase_imgSierra As System.Drawing.Image
     Public clase_imgWelneNor As System.Drawing.Image
+    Public clase_imgSierraNet As System.Drawing.Image
 
     ''' <summary>
     ''' Each image loads in its own Try, so a missing or unreadable file leaves only that field
@@ -46,6 +47,12 @@ Public Class claseExhibeLogo
             clase_imgWelneNor = System.Drawing.Image.FromFile(modWelneNor)
         Catch ex As Exception
             clase_imgWelneNor = Nothing
+        End Try
+
+        Try
+            clase_imgSierraNet = System.Drawing.Image.FromFile(modSierraNet)
+        Catch ex As Exception
+            clase_imgSierraNet = Nothing
         End Try
     End Sub
 

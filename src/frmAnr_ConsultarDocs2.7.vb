@@ -231,7 +231,7 @@ Partial Public Class frmAnr_ConsultarDocs2
         End With
 
         Dim bmp As Bitmap = writer.Write(str)
-        bmp.Save(mPathBmp & "\" & mQrCodeJpg, Imaging.ImageFormat.Png)
+        bmp.Save(mPathBmp & mQrCodeJpg, Imaging.ImageFormat.Png)
     End Sub
 
     Private Sub Cargar_Imagen()

@@ -46,6 +46,8 @@ Partial Class frmAnr_MenuPrincipal
         Me.AltaSeleccionesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AltaAgrupacionesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.AltaLocalizacionesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AsignarLocalizacionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReportesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CatálogosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RepInsumosToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -335,7 +337,7 @@ Partial Class frmAnr_MenuPrincipal
         '
         'AltasToolStripMenuItem
         '
-        Me.AltasToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnalisisDeRendimientoToolStripMenuItem, Me.ToolStripMenuItem1, Me.AltaInsumosToolStripMenuItem, Me.AltaAlmacenesToolStripMenuItem, Me.ToolStripMenuItem3, Me.AltaGruposToolStripMenuItem, Me.AltaSeleccionesToolStripMenuItem, Me.AltaAgrupacionesToolStripMenuItem, Me.ToolStripSeparator1})
+        Me.AltasToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnalisisDeRendimientoToolStripMenuItem, Me.ToolStripMenuItem1, Me.AltaInsumosToolStripMenuItem, Me.AltaAlmacenesToolStripMenuItem, Me.ToolStripMenuItem3, Me.AltaGruposToolStripMenuItem, Me.AltaSeleccionesToolStripMenuItem, Me.AltaAgrupacionesToolStripMenuItem, Me.ToolStripSeparator1, Me.AltaLocalizacionesToolStripMenuItem, Me.AsignarLocalizacionToolStripMenuItem})
         Me.AltasToolStripMenuItem.Image = CType(resources.GetObject("AltasToolStripMenuItem.Image"), System.Drawing.Image)
         Me.AltasToolStripMenuItem.Name = "AltasToolStripMenuItem"
         Me.AltasToolStripMenuItem.Size = New System.Drawing.Size(67, 23)
@@ -419,6 +421,18 @@ Partial Class frmAnr_MenuPrincipal
         '
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(217, 6)
+        '
+        'AltaLocalizacionesToolStripMenuItem
+        '
+        Me.AltaLocalizacionesToolStripMenuItem.Name = "AltaLocalizacionesToolStripMenuItem"
+        Me.AltaLocalizacionesToolStripMenuItem.Size = New System.Drawing.Size(220, 24)
+        Me.AltaLocalizacionesToolStripMenuItem.Text = "&Localizaciones"
+        '
+        'AsignarLocalizacionToolStripMenuItem
+        '
+        Me.AsignarLocalizacionToolStripMenuItem.Name = "AsignarLocalizacionToolStripMenuItem"
+        Me.AsignarLocalizacionToolStripMenuItem.Size = New System.Drawing.Size(220, 24)
+        Me.AsignarLocalizacionToolStripMenuItem.Text = "Asignar locali&zación"
         '
         'ReportesToolStripMenuItem
         '
@@ -676,7 +690,6 @@ Partial Class frmAnr_MenuPrincipal
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.Menu = Me.MainMenu1
         Me.Name = "frmAnr_MenuPrincipal"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Sistema Análisis de Rendimiento - Menú Principal"
@@ -699,5 +712,7 @@ Partial Class frmAnr_MenuPrincipal
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents AltaLocalizacionesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AsignarLocalizacionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

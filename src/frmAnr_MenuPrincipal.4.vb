@@ -14,6 +14,7 @@ Partial Public Class frmAnr_MenuPrincipal
         modLogoSolo = modPathImag & "\Sierra6.jpg"
         modLogoSierra = modPathImag & "\Sierra4.jpg"
         modSierraNet = modPathImag & "\SierraNet.png"
+        modWelneNor = modPathImag & "\WelneNor.png"
     End Sub
 
     Private Sub Leer_LicenciaTemporal()

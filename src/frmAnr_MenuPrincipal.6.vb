@@ -210,7 +210,7 @@ Partial Public Class frmAnr_MenuPrincipal
             objStreamReader.Close()
 
         Catch ex As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
 
     End Sub 'Leer_SsDat

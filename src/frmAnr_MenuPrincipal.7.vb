@@ -85,6 +85,20 @@ Partial Public Class frmAnr_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Sub AltaLocalizacionesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AltaLocalizacionesToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        Dim FrmLoc As New frmAnr_AltLoc
+        FrmLoc.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub AsignarLocalizacionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AsignarLocalizacionToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        Dim FrmLoc As New frmAnr_AsigLoc
+        FrmLoc.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
 
 
     Private Sub RepInsumosToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RepInsumosToolStripMenuItem1.Click

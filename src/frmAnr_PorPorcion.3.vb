@@ -14,7 +14,7 @@ Partial Public Class frmAnr_PorPorcion
 
 #Region " CapCp y CapInsPorPorc "
 
-    Private Sub txtTipIns_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtTipIns_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTipIns.TextChanged
 
         ' The type is checked only once MaxLength characters are typed. Only 0, 1 and 3 are
         ' accepted.
@@ -32,7 +32,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtTipIns_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTipIns_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTipIns.KeyDown
 
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtIns.Focus()
@@ -40,7 +40,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtTipIns_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtTipIns_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTipIns.KeyPress
 
         ' These keys are swallowed as characters so they are not inserted into the text. KeyDown
         ' and KeyUp handle them as navigation.
@@ -59,7 +59,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtTipIns_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTipIns_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTipIns.KeyUp
 
         ' Escape or Up returns to txtRec and re-enables it.
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
@@ -69,7 +69,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtIns_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtIns_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtIns.TextChanged
 
         ' The lookup runs only once the code reaches MaxLength characters.
         If Len(txtIns.Text) = txtIns.MaxLength Then
@@ -107,7 +107,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtIns_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtIns_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIns.KeyDown
 
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtIns.Text) = 0 Then
@@ -121,7 +121,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtIns_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtIns_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtIns.KeyPress
 
         If e.KeyChar = ChrW(Keys.Enter) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
@@ -136,7 +136,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtCan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCan.KeyDown
 
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
@@ -177,7 +177,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub txtCan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCan.KeyPress
 
         If e.KeyChar = ChrW(Keys.Enter) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
@@ -285,7 +285,7 @@ Partial Public Class frmAnr_PorPorcion
 
 #Region " Menus "
 
-    Private Sub mnuConAlm_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuConAlm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuConAlm.Click
         Dim consulta As New frmAnr_ConsultaAlmacen
         consulta.ShowDialog()
 
@@ -299,7 +299,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub mnuAltAlm_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuAltAlm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAltAlm.Click
 
         Dim alta As New frmAnr_AltaAlmacen
         alta.ShowDialog()
@@ -341,7 +341,7 @@ Partial Public Class frmAnr_PorPorcion
     ' Insumos
     '----------------------------
 
-    Private Sub mnuConIns_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuConIns_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuConIns.Click
 
         If Len(txtTipIns.Text) = 0 Then
             modTip = 4
@@ -367,7 +367,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub mnuAltIns_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuAltIns_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAltIns.Click
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -604,7 +604,7 @@ Partial Public Class frmAnr_PorPorcion
 
     End Sub
 
-    Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click, grdCdx.DoubleClick
 
         ' The current row is saved before the totals run and restored after, so the fields below
         ' load the row that was clicked.

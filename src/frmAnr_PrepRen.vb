@@ -371,7 +371,7 @@ Public Class frmAnr_PrepRen
         ModificarToolStripButton1.Enabled = False
 
         'Leer archivo de texto con No. de Localización
-        strTxt = "C:\ContosoDocs\LocPdr.txt"
+        strTxt = "C:\SierraDocs\LocPdr.txt"
         ' The first line of the file holds the location number of this site.
         Try
             FileOpen(1, strTxt, OpenMode.Input, OpenAccess.Default, OpenShare.Default)

@@ -1,0 +1,328 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Data.SqlClient
+
+Partial Public Class frmAnr_PorPorcion
+    Inherits System.Windows.Forms.Form
+
+    ' El insumo analizado (bloque X: txtTipInsX, txtInsX, peso txtCanX, costo txtUniX) sale del
+    ' almacén origen; de su peso se recupera txtRec, que se reparte en las porciones del grid
+    ' (piezas y peso) que entran al destino.
+
+    Private Sub btnLimpiar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLimpiar.Click
+        Limpiar_Insumo()
+    End Sub
+
+    Private Sub txtAld_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAld.TextChanged
+        If Len(txtAld.Text) = txtAld.MaxLength Then
+            Proceso_claveAlmD()
+            If bolExisteAlm = False Then
+                ErrorProv.SetError(txtAld, "No existe el almacén")
+                Beep()
+                txtAld.Text = ""
+                lblAld.Text = ""
+                txtAld.Enabled = True
+                txtAld.Focus()
+            Else
+                If staCnx = "1" Then
+                    If strCtaAlm = "" Then
+                        ErrorProv.SetError(txtAld, "No tiene asignada cuenta contable")
+                        Proceso_NoExisteAlm()
+                        txtAld.Focus()
+                        Exit Sub
+                    Else
+                        ErrorProv.SetError(txtAld, "")
+                    End If
+                End If
+                ErrorProv.SetError(txtAld, "")
+                txtAld.Enabled = False
+                ' Sigue el insumo a analizar.
+                txtTipInsX.Enabled = True
+                txtInsX.Enabled = True
+                NuevoToolStripButton.Enabled = True
+                txtTipInsX.Focus()
+            End If
+        End If
+    End Sub
+
+    Private Sub Proceso_NoExisteAlm()
+        Beep()
+        ActivarInactivar_controles(False)
+        ActivarInactivar_Insumo(False)
+        txtAlm.Focus()
+    End Sub
+
+    Private Sub txtAld_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtAld.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            If Len(txtAld.Text) = 0 Or Val(txtAld.Text) = 0 Then
+                txtAld.Text = ""
+                txtAld.Focus()
+                Exit Sub
+            Else
+                ' "7" se completa a "007", lo que dispara TextChanged.
+                txtAld.Text = StrDup(3 - Len(txtAld.Text), "0") & txtAld.Text
+            End If
+        End If
+    End Sub
+
+    Private Sub txtAld_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAld.KeyPress
+        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = Keys.Tab Or Asc(e.KeyChar) = Keys.Escape Then
+            e.Handled = True
+        Else
+            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
+            Else
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
+    Private Sub txtAld_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtAld.KeyUp
+        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
+            txtAlm.Enabled = True
+            txtAlm.Focus()
+        End If
+    End Sub
+
+    Private Sub txtTipInsX_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTipInsX.TextChanged
+        If Len(txtTipInsX.Text) = txtTipInsX.MaxLength Then
+            Select Case (Val(txtTipInsX.Text))
+                Case 0, 1, 3
+                    ErrorProv.SetError(txtTipInsX, "")
+                    txtInsX.Focus()
+                Case Else
+                    Beep()
+                    ErrorProv.SetError(txtTipInsX, "Tipo de insumo inválido")
+                    txtTipInsX.Focus()
+            End Select
+        End If
+    End Sub
+
+    Private Sub txtTipInsX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTipInsX.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            txtInsX.Focus()
+        End If
+    End Sub
+
+    Private Sub txtTipInsX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTipInsX.KeyPress
+        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = Keys.Tab Or Asc(e.KeyChar) = Keys.Escape Then
+            e.Handled = True
+        Else
+            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
+            Else
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
+    Private Sub txtInsX_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInsX.TextChanged
+        If Len(txtInsX.Text) = txtInsX.MaxLength Then
+            If strAgr = "0" Then
+                If ValidaCtaContab() Then
+                    ErrorProv.SetError(txtAlm, "")
+                    ErrorProv.SetError(txtFac, "")
+                    ErrorProv.SetError(txtAld, "")
+                    Leer_InsX()
+                    If bolExisteIns Then
+                        If Mid(strNomIns, 1, 1) = "*" Then
+                            Beep()
+                            MessageBox.Show("Insumo no autorizado...", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            Nuevo_Insumo()
+                            Exit Sub
+                        End If
+                        ErrorProv.SetError(txtInsX, "")
+                        txtCanX.Enabled = True
+                        Autoriza_Unitario()
+                        btnLimpiar.Visible = True
+                        txtTipInsX.Enabled = False
+                        txtInsX.Enabled = False
+                        txtCanX.Focus()
+                    Else
+                        Beep()
+                        ErrorProv.SetError(txtInsX, "El insumo no existe")
+                        txtCanX.Enabled = False
+                        txtUniX.Enabled = False
+                        txtInsX.Focus()
+                    End If
+                ElseIf Len(txtInsX.Text) = 0 Then
+                    txtIns.Focus()
+                Else
+                    txtCanX.Focus()
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub txtInsX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtInsX.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            If Len(txtInsX.Text) = 0 Then
+                txtInsX.Focus()
+            Else
+                ' "42" se completa a "00042", lo que dispara TextChanged.
+                txtInsX.Text = StrDup(5 - Len(txtInsX.Text), "0") & txtInsX.Text
+                txtCanX.Focus()
+            End If
+        End If
+    End Sub
+
+    Private Sub txtInsX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtInsX.KeyPress
+        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = Keys.Tab Or Asc(e.KeyChar) = Keys.Escape Then
+            e.Handled = True
+        Else
+            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
+            Else
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' El peso a analizar: con el costo unitario da el importe total lblExtX. Sigue el costo si
+    ''' se permite modificarlo (posición 18 de modVecCom), si no el recuperable.
+    ''' </summary>
+    Private Sub txtCanX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCanX.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            Try
+                decCan = CDec(txtCanX.Text)
+            Catch ex As Exception
+                decCan = 0
+            End Try
+            txtCanX.Text = Format(decCan, "#,##0.0000").ToString
+            If decCan = 0 Then
+                Beep()
+                ErrorProv.SetError(txtCanX, "Debe indicar un importe")
+                txtCanX.Focus()
+                Exit Sub
+            End If
+            ErrorProv.SetError(txtCanX, "")
+            Try
+                decUniX = CDec(txtUniX.Text)
+            Catch ex As Exception
+                decUniX = 0
+            End Try
+            lblExtX.Text = Format(decCan * decUniX, "#,##0.00").ToString
+            If Mid(modVecCom, 18, 1) = "0" Then
+                txtRec.Enabled = True
+                txtRec.Focus()
+            Else
+                txtUniX.Focus()
+            End If
+        End If
+    End Sub
+
+    Private Sub txtCanX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCanX.KeyPress
+        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = Keys.Tab Or Asc(e.KeyChar) = Keys.Escape Then
+            e.Handled = True
+        Else
+            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = "." Or e.KeyChar = "-" Then
+            Else
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
+    Private Sub txtCanX_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCanX.KeyUp
+        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
+            txtTipInsX.Enabled = True
+            txtInsX.Enabled = True
+            txtCanX.Enabled = False
+            txtTipInsX.Focus()
+        End If
+    End Sub
+
+    Private Sub txtUniX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUniX.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            Try
+                decUniX = CDec(txtUniX.Text)
+            Catch ex As Exception
+                decUniX = 0
+            End Try
+            txtUniX.Text = Format(decUniX, "#,##0.0000").ToString
+            Try
+                lblExtX.Text = Format(CDec(txtCanX.Text) * decUniX, "#,##0.00").ToString
+            Catch ex As Exception
+                lblExtX.Text = ""
+            End Try
+            txtRec.Enabled = True
+            txtRec.Focus()
+        End If
+    End Sub
+
+    Private Sub txtUniX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUniX.KeyPress
+        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = Keys.Tab Or Asc(e.KeyChar) = Keys.Escape Then
+            e.Handled = True
+        Else
+            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = "." Or e.KeyChar = "-" Then
+            Else
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
+    Private Sub txtUniX_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUniX.KeyUp
+        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
+            txtCanX.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Confirma el recuperable del peso analizado y calcula la merma, su porcentaje y el costo por
+    ''' unidad del recuperable. Sigue el registro de las porciones.
+    ''' </summary>
+    Private Sub txtRec_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRec.KeyDown
+        If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
+            Try
+                decCan = CDec(txtRec.Text)
+            Catch ex As Exception
+                decCan = 0
+            End Try
+            If decCan = 0 Then
+                Beep()
+                ErrorProv.SetError(txtRec, "El recuperable debe ser mayor a cero.")
+                txtRec.Focus()
+                Exit Sub
+            Else
+                ErrorProv.SetError(txtRec, "")
+            End If
+
+            ' Merma = peso analizado - recuperable: 10.0000 y 8.5000 dan 1.5000.
+            decMer = CDec(txtCanX.Text) - decCan
+            If decMer < 0 Then
+                Beep()
+                ErrorProv.SetError(txtRec, "El recuperable, debe ser menor al peso total")
+                txtRec.Focus()
+                Exit Sub
+            Else
+                ErrorProv.SetError(txtRec, "")
+            End If
+
+            txtRec.Text = Format(decCan, "##0.0000").ToString
+            lblMer.Text = Format(decMer, "##0.0000").ToString
+            lblPorMer.Text = Format((decMer / CDec(txtCanX.Text)) * 100, "##0.0").ToString
+            ' Costo por unidad del recuperable: el importe analizado entre el recuperable.
+            lblUniY.Text = Format(CDec(lblExtX.Text) / CDec(txtRec.Text), "##0.0000").ToString
+            lblExtY.Text = Format(CDec(lblUniY.Text) * CDec(txtRec.Text), "#,##0.00").ToString
+            txtRec.Enabled = False
+            txtTipIns.Enabled = True
+            txtIns.Enabled = True
+            txtTipIns.Focus()
+        End If
+    End Sub
+
+    Private Sub txtRec_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRec.KeyPress
+        If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
+            e.Handled = True
+        ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = "." Or e.KeyChar = "-" Then
+        Else
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub txtRec_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRec.KeyUp
+        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
+            txtCanX.Enabled = True
+            txtCanX.Focus()
+        End If
+    End Sub
+
+End Class
