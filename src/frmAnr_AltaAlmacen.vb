@@ -4,7 +4,6 @@ Public Class frmAnr_AltaAlmacen
 
     Private cnnBDOpe As New System.Data.SqlClient.SqlConnection
     'Para la tabla OpeAlm
-    Private dapAlm As New System.Data.SqlClient.SqlDataAdapter
     Private cmdAlm As New System.Data.SqlClient.SqlCommand
     Private darAlm As System.Data.SqlClient.SqlDataReader
     Private strAlm As String

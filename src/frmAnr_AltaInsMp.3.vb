@@ -103,10 +103,8 @@ Partial Public Class frmAnr_AltaInsMp
         ' before this open.
         FileOpen(1, strTxt, OpenMode.Input)
         intK = 0
-        ' All four connections stay open for the whole import and are closed only after the last
+        ' These three connections stay open for the whole import and are closed only after the last
         ' line.
-        cnnBDOpeUpc.ConnectionString = modstrcnnBDOpe
-        cnnBDOpeUpc.Open()
         cnnBDOpe.ConnectionString = modstrcnnBDOpe
         cnnBDOpe.Open()
         cnnBDOpeIns.ConnectionString = modstrcnnBDOpe
@@ -231,9 +229,6 @@ Partial Public Class frmAnr_AltaInsMp
         strFechaG = Format(Now, "yyyyMMdd").ToString
         ' strVec is 100 "0" characters, used for the vector columns of a new item.
         strVec = StrDup(100, "0")
-        strUpc = "SELECT * FROM OpeIns WHERE OpeIns_Upc = " & PreparaStr(strCveUpc)
-
-        Existe_Upc()
         Asignar_CampoInsBas()
 
         ' The SAT product code, SAT unit and property account come from the form's text boxes, not
@@ -265,6 +260,12 @@ Partial Public Class frmAnr_AltaInsMp
             strCtaPredial = ""
         End Try
 
+        ' Looked up after the SAT lookups above, which reset bolExisteUpc and need cnnBDOpeUpc closed.
+        strUpc = "SELECT * FROM OpeIns WHERE OpeIns_Upc = " & PreparaStr(strCveUpc)
+        cnnBDOpeUpc.ConnectionString = modstrcnnBDOpe
+        cnnBDOpeUpc.Open()
+        Existe_Upc()
+        cnnBDOpeUpc.Close()
 
         Try
             ' An existing UPC is updated using the key in strClave. Only description, price, date,

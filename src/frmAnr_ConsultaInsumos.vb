@@ -71,19 +71,21 @@ Public Class frmAnr_ConsultaInsumos
 
     ''' <summary>
     ''' Enter takes the current row, as a double click does; Esc closes with the key left empty.
+    ''' Both are taken here, before the focused control sees them (the grid would move on a row).
     ''' </summary>
-    Private Sub frmAnr_ConsultaInsumos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
-        Select Case e.KeyCode
+        Select Case keyData
             Case Keys.Enter
-                e.SuppressKeyPress = True
                 grdIns_DoubleClick(grdIns, EventArgs.Empty)
+                Return True
             Case Keys.Escape
-                e.SuppressKeyPress = True
                 Me.Close()
+                Return True
         End Select
+        Return MyBase.ProcessCmdKey(msg, keyData)
 
-    End Sub
+    End Function
 
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
 

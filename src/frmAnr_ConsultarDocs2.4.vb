@@ -58,6 +58,8 @@ Partial Public Class frmAnr_ConsultarDocs2
         Catch ex As Exception
         End Try
         cmbTipo.Enabled = False
+        ' Under Mono, an empty read-only DataGrid that takes the first focus throws; the name filter takes it.
+        ActiveControl = txtNombre
     End Sub
 
     Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed

@@ -40,7 +40,6 @@ Partial Class frmAnr_MaxImg
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(640, 480)
         Me.Controls.Add(Me.picImg)
-        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmAnr_MaxImg"

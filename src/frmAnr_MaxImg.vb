@@ -22,18 +22,14 @@ Public Class frmAnr_MaxImg
 
     End Sub
 
-    Private Sub frmAnr_MaxImg_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
-        If e.KeyCode = Keys.Escape Then
+        If keyData = Keys.Escape Then
             Me.Close()
+            Return True
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
 
-    End Sub
-
-    Private Sub picImg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picImg.Click
-
-        Me.Close()
-
-    End Sub
+    End Function
 
 End Class

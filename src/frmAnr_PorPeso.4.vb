@@ -125,6 +125,7 @@ Partial Public Class frmAnr_PorPeso
         txtRec.Enabled = False
 
         lblUniY.Text = ""
+        lblExtY.Text = ""
 
         lblMer.Text = ""
         lblPorMer.Text = ""

@@ -337,7 +337,7 @@ Partial Public Class frmAnr_PorPeso
     Private Sub Asignar_StrCon()
         strCon = "AR 2 - TRASPASO DEL ALMACEN " & _
                  txtAlm.Text.Trim & " " & lblAlm.Text.Trim & " AL " & _
-                 txtAld.Text.Trim & " " & lblAlmDes.Text.Trim & _
+                 txtAld.Text.Trim & " " & lblAld.Text.Trim & _
                  "   FOLIO " & CType(txtFac, System.Windows.Forms.TextBox).Text & "  " & _
                  dtpFec.Value.ToShortDateString
         ' Cut to 150 characters so it fits the @aDes parameter size.

@@ -14,6 +14,55 @@ Partial Public Class frmAnr_PorPorcion
         Limpiar_Insumo()
     End Sub
 
+    Private Sub txtAlm_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAlm.TextChanged
+        ' El almacén origen, del que sale el insumo analizado. Se busca al completar la clave.
+        If Len(txtAlm.Text) = txtAlm.MaxLength Then
+            Proceso_claveAlm()
+            If bolExisteAlm Then
+                If staCnx = "1" Then
+                    If strCtaAlm = "" Then
+                        ErrorProv.SetError(txtAlm, "No tiene asignada cuenta contable")
+                        Proceso_NoExisteAlm()
+                        Return
+                    Else
+                        ErrorProv.SetError(txtAlm, "")
+                    End If
+                End If
+            Else
+                ErrorProv.SetError(txtAlm, "No existe el almacén")
+                Proceso_NoExisteAlm()
+                Return
+            End If
+            txtAlm.Enabled = False
+            txtAld.Enabled = True
+            txtAld.Focus()
+        End If
+    End Sub
+
+    Private Sub txtAlm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtAlm.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            If Len(txtAlm.Text) = 0 Or Val(txtAlm.Text) = 0 Then
+                txtAlm.Text = ""
+                txtAlm.Focus()
+                Exit Sub
+            Else
+                ' "7" se completa a "007", lo que dispara TextChanged.
+                txtAlm.Text = StrDup(3 - Len(txtAlm.Text), "0") & txtAlm.Text
+            End If
+        End If
+    End Sub
+
+    Private Sub txtAlm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAlm.KeyPress
+        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = Keys.Tab Or Asc(e.KeyChar) = Keys.Escape Then
+            e.Handled = True
+        Else
+            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
+            Else
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
     Private Sub txtAld_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAld.TextChanged
         If Len(txtAld.Text) = txtAld.MaxLength Then
             Proceso_claveAlmD()
@@ -84,6 +133,49 @@ Partial Public Class frmAnr_PorPorcion
         End If
     End Sub
 
+    Private Sub txtTca_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTca.KeyDown
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
+            txtTipInsX.Focus()
+        End If
+    End Sub
+
+    Private Sub txtTca_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTca.KeyPress
+        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = Keys.Tab Or Asc(e.KeyChar) = Keys.Escape Then
+            e.Handled = True
+        Else
+            If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = "." Or e.KeyChar = "-" Then
+            Else
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
+    Private Sub txtTca_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTca.LostFocus
+        ' Lo que no es número queda en 1.0000.
+        Try
+            txtTca.Text = Format(CDec(txtTca.Text), "###0.0000")
+        Catch ex As Exception
+            txtTca.Text = Format(1, "###0.0000")
+        End Try
+        Call Tipo_de_Cambio()
+        txtTipInsX.Focus()
+    End Sub
+
+    Private Sub txtFac_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFac.LostFocus
+        ErrorProv.SetError(txtFac, "")
+    End Sub
+
+    Private Sub dtpFec_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFec.ValueChanged
+        ' La fecha va en el concepto de la póliza, que se arma de nuevo si ya hay renglones.
+        If staCnx = "1" Then
+            If davCdx.Count > 0 Then
+                Asignar_StrCon()
+                Crear_PolizaContab()
+                Exhibe_DiasCad()
+            End If
+        End If
+    End Sub
+
     Private Sub txtTipInsX_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTipInsX.TextChanged
         If Len(txtTipInsX.Text) = txtTipInsX.MaxLength Then
             Select Case (Val(txtTipInsX.Text))
@@ -101,6 +193,14 @@ Partial Public Class frmAnr_PorPorcion
     Private Sub txtTipInsX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTipInsX.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtInsX.Focus()
+        End If
+    End Sub
+
+    Private Sub txtTipInsX_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTipInsX.KeyUp
+        ' Esc o flecha arriba regresan al almacén destino.
+        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
+            txtAld.Enabled = True
+            txtAld.Focus()
         End If
     End Sub
 
@@ -323,6 +423,41 @@ Partial Public Class frmAnr_PorPorcion
             txtCanX.Enabled = True
             txtCanX.Focus()
         End If
+    End Sub
+
+    Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrar.Click
+        If grdCdx.CurrentRowIndex <> -1 Then
+            davCdx.Delete(grdCdx.CurrentRowIndex)
+            Calcula_total()
+            Calcula_TotalExt()
+            Nuevo_Insumo()
+            ' La póliza se arma de nuevo con el importe que queda.
+            If staCnx = "1" And davCdx.Count > 0 Then
+                If Mid(modVecCom, 89, 1) <> "1" Then
+                    If Validar_CtaContab_Alm() Then Crear_PolizaContab()
+                End If
+            End If
+        End If
+        Verificar_Impresion()
+        bolNuevoCdx = True
+    End Sub
+
+    Private Sub btnGrabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar.Click
+        Try
+            decCan = CDec(txtCan.Text)
+        Catch ex As Exception
+            decCan = 0
+        End Try
+        ' Con el renglón escogido en el grid (bolNuevoCdx en False) se sobrescribe ese renglón,
+        ' con las piezas de txtCan y el peso de txtPes.
+        Definir_DecIvaIns()
+        Proceso_Registrar()
+        If staCnx = "1" Then
+            If Mid(modVecCom, 89, 1) <> "1" Then
+                If Validar_CtaContab_Alm() Then Crear_PolizaContab()
+            End If
+        End If
+        Verificar_Impresion()
     End Sub
 
 End Class

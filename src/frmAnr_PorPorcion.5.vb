@@ -201,6 +201,7 @@ Partial Public Class frmAnr_PorPorcion
         txtRec.Text = ""
         txtRec.Enabled = False
         lblUniY.Text = ""
+        lblExtY.Text = ""
         lblMer.Text = ""
         lblPorMer.Text = ""
 

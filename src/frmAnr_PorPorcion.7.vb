@@ -359,7 +359,7 @@ Partial Public Class frmAnr_PorPorcion
     End Sub
     Private Sub Asignar_StrCon()
         strCon = "AR 1 - TRASPASO DEL ALMACEN " & txtAlm.Text.Trim & " " & lblAlm.Text.Trim & _
-            " AL " & txtAld.Text.Trim & " " & lblAlmDes.Text.Trim & "   FOLIO " & txtFac.Text & _
+            " AL " & txtAld.Text.Trim & " " & lblAld.Text.Trim & "   FOLIO " & txtFac.Text & _
             "  " & dtpFec.Value.ToShortDateString
         If Len(strCon) > 150 Then
             strCon = Mid(strCon, 1, 150)

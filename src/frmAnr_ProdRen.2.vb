@@ -67,6 +67,8 @@ Partial Public Class frmAnr_ProdRen
         mTipPolT = "PT"
         ' Modify starts disabled every time the form loads.
         ModificarToolStripButton1.Enabled = False
+        ' Under Mono, an empty read-only DataGrid that takes the first focus throws; the shift button takes it.
+        ActiveControl = btnTur1
 
     End Sub
 End Class

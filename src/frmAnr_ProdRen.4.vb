@@ -504,7 +504,6 @@ Partial Public Class frmAnr_ProdRen
         Exhibir_Receta()
         For intI = 0 To davCdx2.Count - 1
             strClaveIns = davCdx2(intI).Item("aIns")
-            strNomIns = davCdx2(intI).Item("aDes")
             decPes = davCdx2(intI).Item("aPes")
             strUni = davCdx2(intI).Item("aUni")
             decUni = davCdx2(intI).Item("aPco")

@@ -243,7 +243,7 @@ Partial Public Class frmAnr_aPorcion
 
     Private Sub Asignar_StrCon()
         strCon = "AR 3 - TRASPASO DEL ALMACEN " & txtAlm.Text.Trim & " " & lblAlm.Text.Trim & " AL " & txtAld.Text.Trim & " " & _
-                lblAlmDes.Text.Trim & "   FOLIO " & txtFac.Text & "  " & _
+                lblAld.Text.Trim & "   FOLIO " & txtFac.Text & "  " & _
                 dtpFec.Value.ToShortDateString
         ' 150 matches the width of @aDes (CntCdx_Des), so longer text is cut to fit.
         If Len(strCon) > 150 Then

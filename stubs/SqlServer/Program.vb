@@ -16,7 +16,6 @@ Module Program
         Dim pg = Environment.GetEnvironmentVariable("JALSAFEN_PG")
         If String.IsNullOrWhiteSpace(pg) Then pg = DefaultPg
         Dim listener As New TcpListener(IPAddress.Loopback, port)
-        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         listener.Start()
         Log(0, $"listening on 127.0.0.1:{port}, PostgreSQL {Session.Describe(pg)}")
         Do

@@ -35,6 +35,9 @@ EXE="$HERE/bin/Debug/net48/SqlServer.exe"
 if [ ! -f "$EXE" ] || [ -n "$(find "$HERE" -maxdepth 1 \( -name '*.vb' -o -name '*.vbproj' \) -newer "$EXE")" ]; then
   dotnet build "$HERE/SqlServer.vbproj" -nologo -v q >&2
 fi
+if (exec 3<>/dev/tcp/127.0.0.1/$PORT) 2>/dev/null; then
+  echo "port $PORT is already taken by a process that start.sh did not start" >&2; exit 1
+fi
 env -u MONO_IOMAP nohup mono "$EXE" "$PORT" >"$LOG" 2>&1 &
 echo $! > "$PIDFILE"
 for _ in $(seq 100); do

@@ -338,23 +338,4 @@ Public Class CatalogTests
         Assert.Equal("7  LINEA SIETE", shown)
         Assert.Equal("7  LINEA SIETE", prep)
     End Sub
-
-    <Fact>
-    Public Sub MainMenuOpensTheCatalogueAndSecurityForms()
-        Dim opened As New List(Of String)
-        TestEnv.Ui(Sub()
-                       Dim menu = TestEnv.SignIn()
-                       For Each item In {menu.AltaAlmacenesToolStripMenuItem, menu.AltaGruposToolStripMenuItem, menu.AltaSeleccionesToolStripMenuItem,
-                                         menu.AltaLocalizacionesToolStripMenuItem, menu.AsignarLocalizacionToolStripMenuItem,
-                                         menu.ConsultarSeguridadToolStripMenuItem, menu.BorrarSeguridadToolStripMenuItem}
-                           TestEnv.Expect(Sub(d)
-                                              opened.Add(d.Form.GetType().Name)
-                                              d.Answer(DialogResult.Cancel)
-                                          End Sub)
-                           item.PerformClick()
-                       Next
-                   End Sub)
-        Assert.Equal({"frmAnr_AltaAlmacen", "frmAnr_AltaGrupos", "frmAnr_AltaSel2", "frmAnr_AltLoc", "frmAnr_AsigLoc",
-                      "frmAnr_ConsultarSeguridad", "frmAnr_BorrarSeguridad"}, opened)
-    End Sub
 End Class

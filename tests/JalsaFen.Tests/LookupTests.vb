@@ -1,35 +1,36 @@
-Imports System.Collections.Generic
-
 ''' <summary>
 ''' The lookup dialogs (issue 6): each is opened as its callers open it (globals set, then
-''' ShowDialog), a row is picked through the dialog's own search box and Enter key handler, and
-''' the key it hands back in its Module1 global is checked.
+''' ShowDialog), a row is picked through the dialog's own search box and an Enter pressed on its
+''' grid, and the key it hands back in its Module1 global is checked.
 ''' </summary>
 Public Class LookupTests
 
     ''' <summary>Opens the dialog; while it is shown, types the search text (if any), makes row
-    ''' <paramref name="row"/> current and presses the key through the form's KeyDown handler.
+    ''' <paramref name="row"/> current and presses the key on the grid (Keys.None: double-clicks it).
     ''' Returns the rows the grid showed.</summary>
     Private Function Pick(frm As Form, buscar As String, Optional row As Integer = 0, Optional key As Keys = Keys.Enter) As Integer
         Dim shown As Integer = -1
         TestEnv.Expect(Sub(d)
                            If buscar IsNot Nothing Then CType(d.Form.Controls.Find("txtNombre", True)(0), TextBox).Text = buscar
-                           Dim grd = CType(d.Form.Controls.Find(GridName(d.Form), True)(0), DataGrid)
+                           Dim grd = d.Form.Controls("GroupBox1").Controls.OfType(Of DataGrid)().First()
                            shown = CType(grd.DataSource, DataView).Count
                            If shown > 0 Then grd.CurrentRowIndex = row
-                           TestEnv.CallPrivate(d.Form, d.Form.Name & "_KeyDown", d.Form, New KeyEventArgs(key))
+                           If key = Keys.None Then
+                               TestEnv.CallPrivate(d.Form, grd.Name & "_DoubleClick", grd, EventArgs.Empty)
+                           Else
+                               Press(grd, key)
+                           End If
                        End Sub)
         frm.ShowDialog()
         Assert.False(frm.Visible)
         Return shown
     End Function
 
-    Private Function GridName(f As Form) As String
-        For Each c As Control In f.Controls.Find("GroupBox1", False)(0).Controls
-            If TypeOf c Is DataGrid Then Return c.Name
-        Next
-        Return ""
-    End Function
+    ''' <summary>Hands the key to the control as the message loop does with a key press.</summary>
+    Private Sub Press(c As Control, key As Keys)
+        Dim msg = Message.Create(c.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+        c.PreProcessMessage(msg)
+    End Sub
 
     <Fact>
     Public Sub ConsultaInsumos_FiltersByTypeOrUpc_AndHandsKeyAndUpc()
@@ -79,7 +80,7 @@ Public Class LookupTests
         TestEnv.Exec("BDOpe", "INSERT INTO OpeGpo (OpeGpo_Clave, OpeGpo_Desc) VALUES ('L67','LKP6 POSTRES'), ('L68','LKP6 SOPAS')")
         TestEnv.Ui(Sub()
                        TestEnv.SignIn()
-                       Assert.Equal(2, Pick(New frmAnr_ConsultaGrupos, "LKP6", row:=1))
+                       Assert.Equal(2, Pick(New frmAnr_ConsultaGrupos, "LKP6", row:=1, key:=Keys.None))
                        Assert.Equal("L68", modClaveGpo)
                    End Sub)
     End Sub
@@ -164,7 +165,7 @@ Public Class LookupTests
                        TestEnv.Expect(Sub(d)
                                           caption = d.Form.Text
                                           img = f.picImg.Image
-                                          TestEnv.CallPrivate(f, "frmAnr_MaxImg_KeyDown", f, New KeyEventArgs(Keys.Escape))
+                                          Press(f.picImg, Keys.Escape)
                                       End Sub)
                        f.ShowDialog()
                        Assert.False(f.Visible)

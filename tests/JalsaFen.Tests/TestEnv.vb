@@ -35,7 +35,7 @@ End Class
 ''' the SQL Server stand-in, and the state that a passed start leaves.
 ''' </summary>
 Public Module TestEnv
-    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private work As BlockingCollection(Of Action)
     Private uiThread As Thread
     Private ReadOnly answers As New Queue(Of Action(Of Dialog))
     Private ReadOnly seen As New HashSet(Of Form)
@@ -51,36 +51,40 @@ Public Module TestEnv
     ''' <summary>Runs the action on the UI thread and waits for it; its exception is the caller's.</summary>
     Public Sub Ui(action As Action)
         If uiThread Is Nothing Then
-            uiThread = New Thread(AddressOf UiLoop)
+            work = New BlockingCollection(Of Action)
+            Dim queue = work
+            uiThread = New Thread(Sub() UiLoop(queue))
             uiThread.SetApartmentState(ApartmentState.STA)
             uiThread.IsBackground = True
             uiThread.Start()
         End If
         Dim failure As Exception = Nothing
-        Using done As New ManualResetEventSlim
-            work.Add(Sub()
-                         Try
-                             action()
-                         Catch ex As Exception
-                             failure = ex
-                         Finally
-                             For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
-                                 f.Dispose()
-                             Next
-                             answers.Clear()
-                             done.Set()
-                         End Try
-                     End Sub)
-            If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("UI action did not end")
-        End Using
+        Dim done As New ManualResetEventSlim ' not disposed: a stuck action may still set it later
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
+                             f.Dispose()
+                         Next
+                         answers.Clear()
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(2)) Then
+            uiThread = Nothing ' the stuck thread is left behind: the next test gets a new one
+            Throw New TimeoutException("UI action did not end")
+        End If
         If failure IsNot Nothing Then Throw New TargetInvocationException(failure.Message, failure)
     End Sub
 
-    Private Sub UiLoop()
+    Private Sub UiLoop(queue As BlockingCollection(Of Action))
         Dim timer As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, AddressOf AnswerDialogs
         timer.Start()
-        For Each action In work.GetConsumingEnumerable()
+        For Each action In queue.GetConsumingEnumerable()
             action()
         Next
     End Sub
@@ -104,7 +108,13 @@ Public Module TestEnv
                 AddHandler f.VisibleChanged, AddressOf Forget
                 Dim d As New Dialog(f)
                 If answers.Count > 0 Then
-                    answers.Dequeue()(d)
+                    ' Mono fires no timer again while its Tick runs, so a second timer answers
+                    ' the dialogs that this answer opens.
+                    Using nested As New Windows.Forms.Timer With {.Interval = 50}
+                        AddHandler nested.Tick, AddressOf AnswerDialogs
+                        nested.Start()
+                        answers.Dequeue()(d)
+                    End Using
                 Else
                     Unexpected.Add(d.Caption & ": " & d.Text)
                     d.Answer(DialogResult.Cancel)
