@@ -197,6 +197,7 @@ Public Module TestEnv
     ''' main form's own parameter reading. Returns the main form (not shown). Call it on the UI thread.
     ''' </summary>
     Public Function SignIn() As frmAnr_MenuPrincipal
+        Unexpected.Clear()
         modSvrSql = Server
         modPswSql = ""
         mVecCnx = StrDup(10, "0")
