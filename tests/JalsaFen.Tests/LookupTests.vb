@@ -101,9 +101,9 @@ Public Class LookupTests
         For Each t In {"OpeSel", "OpeAci", "OpeAcc"}
             TestEnv.Exec("BDOpe", "DELETE FROM " & t & " WHERE " & t & "_Des = 'LKP6 SEL'")
         Next
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeSel VALUES ('L60','LKP6 SEL')")
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeAci VALUES ('L61','LKP6 SEL')")
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeAcc VALUES ('L62','LKP6 SEL')")
+        TestEnv.Exec("BDOpe", "INSERT INTO OpeSel VALUES ('060','LKP6 SEL')")
+        TestEnv.Exec("BDOpe", "INSERT INTO OpeAci VALUES ('061','LKP6 SEL')")
+        TestEnv.Exec("BDOpe", "INSERT INTO OpeAcc VALUES ('062','LKP6 SEL')")
         TestEnv.Ui(Sub()
                        TestEnv.SignIn()
                        ' AltaInsMpCto keeps one dialog for both policy groups (modAc 1, then 2).
@@ -111,7 +111,7 @@ Public Class LookupTests
                        For Each ac In {0, 1, 2}
                            modAc = ac
                            Assert.Equal(1, Pick(If(ac = 0, New frmAnr_ConsultaSelecciones, frmConSel), "LKP6 SEL"))
-                           Assert.Equal("L6" & ac, modClaveSel)
+                           Assert.Equal("06" & ac, modClaveSel)
                        Next
                    End Sub)
     End Sub

@@ -38,6 +38,8 @@ Public Class SqlServerTests
             Assert.Equal(2.5D, dar.GetDecimal(5))
             dar.Close()
         End Using
+        ' rows this bare would stand in the yield lists of the job tests
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeRen WHERE OpeRen_Fol = 'SQL00001'")
     End Sub
 
     <Fact>
@@ -57,6 +59,7 @@ Public Class SqlServerTests
             Call New SqlCommand("Insert OpeMov (OpeMov_Cve, OpeMov_Ins, OpeMov_Can) Values ('" & key & "', '100002', 2)", cnn).ExecuteNonQuery()
             Assert.Equal(2, New SqlCommand("DELETE OpeMov WHERE OpeMov_Cve = '" & key & "'", cnn).ExecuteNonQuery())
         End Using
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeDoc WHERE OpeDoc_Cve = @p0", key)
     End Sub
 
     <Fact>
