@@ -92,14 +92,14 @@ Public Class ReportTests
 
     <Fact>
     Public Sub GroupListsAndCountSheet()
-        TestEnv.Exec("BDOpe", "DELETE FROM OpeStk WHERE OpeStk_Gpo = '981'")
-        TestEnv.Exec("BDOpe", "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '981'")
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeStk WHERE OpeStk_Gpo IN ('981', '983')")
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeGpo WHERE OpeGpo_Clave IN ('981', '983')")
         TestEnv.Exec("BDOpe", "DELETE FROM OpeAlm WHERE OpeAlm_Clave = '981'")
         TestEnv.Exec("BDOpe", "DELETE FROM OpeIns WHERE OpeIns_Cve IN ('981101', '981102')")
         TestEnv.Exec("BDOpe", "DELETE FROM OpeIfi WHERE OpeIfi_Cve = '981981102'")
         TestEnv.Exec("BDOpe", "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco, OpeIns_Fco) VALUES ('981101', 'POLLO REPORTE', 'KG', 1), ('981102', 'SAL REPORTE', 'KG', 4)")
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeGpo VALUES ('981', 'GRUPO REPORTE Q81', '981101', 1)")
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeStk (OpeStk_Gpo, OpeStk_Ins, OpeStk_Max, OpeStk_Pes) VALUES ('981', '981101', 2, 0.5), ('981', '981102', 1, 0.1)")
+        TestEnv.Exec("BDOpe", "INSERT INTO OpeGpo VALUES ('981', 'GRUPO REPORTE Q81', '981101', 1), ('983', 'GRUPO REPORTE Q83', '981101', 1)")
+        TestEnv.Exec("BDOpe", "INSERT INTO OpeStk (OpeStk_Gpo, OpeStk_Ins, OpeStk_Max, OpeStk_Pes) VALUES ('981', '981101', 2, 0.5), ('981', '981102', 1, 0.1), ('983', '981102', 3, 0.2)")
         TestEnv.Exec("BDOpe", "INSERT INTO OpeAlm VALUES ('981', 'ALMACEN REPORTE', '', '')")
         TestEnv.Exec("BDOpe", "INSERT INTO OpeIfi (OpeIfi_Cve, OpeIfi_00, OpeIfi_Alm, OpeIfi_Ins) VALUES ('981981102', 12.25, '981', '981102')")
         Dim sheet As ReportDocument = Nothing, sheetRows As DataTable = Nothing, group As ReportDocument = Nothing, groupIns As List(Of String) = Nothing
@@ -133,7 +133,7 @@ Public Class ReportTests
         Assert.Equal({"981101", "981102"}, groupIns)
         Assert.NotSame(group, rpt)
         Assert.Contains("GRUPO REPORTE Q81", Column("aDgp"))
-        Assert.True(Column("aDgp").Count > 2)
+        Assert.Contains("GRUPO REPORTE Q83", Column("aDgp"))
         Assert.Empty(TestEnv.Unexpected)
     End Sub
 
