@@ -621,3 +621,9 @@ VALUES ('0001', '01', 1, '', 0,
     '', '', '', '', '',
     16, 11, 0, 0, 0, '000',
     repeat('0', 500), '2000-01-01', '2099-12-31');
+
+-- VAT tables at the rates the parameters fall back to (OpePrm_Iva0-2: 16, 11, 0), and the supply
+-- types of the ingredient form's combo; the UPC import files its items under index 3.
+INSERT INTO OpeIva VALUES ('0', 16), ('1', 11), ('2', 0);
+INSERT INTO OpeTip VALUES ('01', 'MATERIA PRIMA'), ('02', 'INSUMO'), ('03', 'ENVASE Y EMPAQUE'),
+    ('04', 'PRODUCTO DE REVENTA');

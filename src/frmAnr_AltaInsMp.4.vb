@@ -120,6 +120,7 @@ Partial Public Class frmAnr_AltaInsMp
         ' Same auto-advance as txtIva. chkTabla decides whether the code is kept in strTablaIesp
         ' or cleared.
         If Len(txtIesp.Text) = txtIesp.MaxLength Then
+            strTablaIesp = txtIesp.Text
             Leer_Iesp()
             If chkTabla.Checked = True Then
                 strTablaIesp = txtIesp.Text

@@ -7,6 +7,7 @@ Partial Public Class frmAnr_AltaInsMp
     Private Sub Leer_Iva()
 
         lblIva.Text = ""
+        modDecIva = 0
         bolExisteIva = False
         Try
             cnnBDOpeIva.ConnectionString = modstrcnnBDOpe
@@ -19,6 +20,7 @@ Partial Public Class frmAnr_AltaInsMp
                 If darIva.Read = True Then
                     Try
                         lblIva.Text = Format(darIva.GetDecimal(1), "##0.00")
+                        modDecIva = darIva.GetDecimal(1)
                         bolExisteIva = True
                     Catch ex As Exception
                         lblIva.Text = ""

@@ -14,11 +14,8 @@ Partial Class frmAnr_ManParametros
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents cboMes As System.Windows.Forms.ComboBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents txtTca As ControlTextBoxDecimal.clase_TextBoxDecimal
     Friend WithEvents Label3 As System.Windows.Forms.Label
@@ -46,11 +43,8 @@ Partial Class frmAnr_ManParametros
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
-        Me.Label1 = New System.Windows.Forms.Label
-        Me.cboMes = New System.Windows.Forms.ComboBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.txtTca = New ControlTextBoxDecimal.clase_TextBoxDecimal
         Me.Label3 = New System.Windows.Forms.Label
@@ -72,41 +66,9 @@ Partial Class frmAnr_ManParametros
         Me.btnGrabar = New System.Windows.Forms.Button
         Me.btnCancelar = New System.Windows.Forms.Button
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
         Me.SuspendLayout()
-        '
-        'GroupBox1
-        '
-        Me.GroupBox1.Controls.Add(Me.Label1)
-        Me.GroupBox1.Controls.Add(Me.cboMes)
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 8)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(432, 52)
-        Me.GroupBox1.TabIndex = 0
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Período"
-        '
-        'Label1
-        '
-        Me.Label1.Location = New System.Drawing.Point(8, 20)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(120, 20)
-        Me.Label1.TabIndex = 21
-        Me.Label1.Text = "Mes de operación"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        '
-        'cboMes
-        '
-        Me.cboMes.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboMes.Items.AddRange(New Object() {"Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre"})
-        Me.cboMes.Location = New System.Drawing.Point(136, 20)
-        Me.cboMes.MaxDropDownItems = 12
-        Me.cboMes.Name = "cboMes"
-        Me.cboMes.Size = New System.Drawing.Size(128, 21)
-        Me.cboMes.TabIndex = 0
-        Me.ToolTip1.SetToolTip(Me.cboMes, "Mes en el que se registran los movimientos")
         '
         'GroupBox2
         '
@@ -118,10 +80,10 @@ Partial Class frmAnr_ManParametros
         Me.GroupBox2.Controls.Add(Me.txtNumSuc)
         Me.GroupBox2.Controls.Add(Me.Label5)
         Me.GroupBox2.Controls.Add(Me.txtComent)
-        Me.GroupBox2.Location = New System.Drawing.Point(8, 64)
+        Me.GroupBox2.Location = New System.Drawing.Point(8, 8)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(432, 120)
-        Me.GroupBox2.TabIndex = 1
+        Me.GroupBox2.TabIndex = 0
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "Operación"
         '
@@ -209,10 +171,10 @@ Partial Class frmAnr_ManParametros
         Me.GroupBox3.Controls.Add(Me.dtpFecCon1)
         Me.GroupBox3.Controls.Add(Me.Label9)
         Me.GroupBox3.Controls.Add(Me.dtpFecCon2)
-        Me.GroupBox3.Location = New System.Drawing.Point(8, 188)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 132)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(432, 148)
-        Me.GroupBox3.TabIndex = 2
+        Me.GroupBox3.TabIndex = 1
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "Contabilidad"
         '
@@ -306,38 +268,35 @@ Partial Class frmAnr_ManParametros
         '
         'btnGrabar
         '
-        Me.btnGrabar.Location = New System.Drawing.Point(272, 344)
+        Me.btnGrabar.Location = New System.Drawing.Point(272, 288)
         Me.btnGrabar.Name = "btnGrabar"
         Me.btnGrabar.Size = New System.Drawing.Size(80, 26)
-        Me.btnGrabar.TabIndex = 3
+        Me.btnGrabar.TabIndex = 2
         Me.btnGrabar.Text = "&Grabar"
         '
         'btnCancelar
         '
-        Me.btnCancelar.Location = New System.Drawing.Point(360, 344)
+        Me.btnCancelar.Location = New System.Drawing.Point(360, 288)
         Me.btnCancelar.Name = "btnCancelar"
         Me.btnCancelar.Size = New System.Drawing.Size(80, 26)
-        Me.btnCancelar.TabIndex = 4
+        Me.btnCancelar.TabIndex = 3
         Me.btnCancelar.Text = "&Cancelar"
         '
         'frmAnr_ManParametros
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.CancelButton = Me.btnCancelar
-        Me.ClientSize = New System.Drawing.Size(448, 378)
+        Me.ClientSize = New System.Drawing.Size(448, 322)
         Me.Controls.Add(Me.btnCancelar)
         Me.Controls.Add(Me.btnGrabar)
         Me.Controls.Add(Me.GroupBox3)
         Me.Controls.Add(Me.GroupBox2)
-        Me.Controls.Add(Me.GroupBox1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmAnr_ManParametros"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Sistema Análisis de Rendimiento - Parámetros"
-        Me.GroupBox1.ResumeLayout(False)
-        Me.GroupBox1.PerformLayout()
         Me.GroupBox2.ResumeLayout(False)
         Me.GroupBox2.PerformLayout()
         Me.GroupBox3.ResumeLayout(False)

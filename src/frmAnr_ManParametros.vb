@@ -4,11 +4,11 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Parameters of the operation (row '0001' of OpePrm in BDOpe) that the yield forms read: the
-''' operating month, the exchange rate, the default purchase warehouse, the branch, the comment
+''' exchange rate, the default purchase warehouse, the branch, the comment
 ''' item, the VAT account, the accounting interface switch (position 10 of OpePrm_VecFac), the check
 ''' of the accounting date window (position 120 of OpePrm_VecCom) and that window. Grabar writes
-''' them, hands them on in the globals that Leer_Parametros fills (modNomMes for the month) and logs
-''' the change. Cancelar changes nothing.
+''' them, hands them on in the globals that Leer_Parametros fills and logs the change. Cancelar
+''' changes nothing. The operating month is left to Definir período (frmAnr_ManPeriodo).
 ''' </summary>
 Public Class frmAnr_ManParametros
 
@@ -30,13 +30,13 @@ Public Class frmAnr_ManParametros
         Catch ex As Exception
         End Try
 
-        cboMes.Focus()
+        txtTca.Focus()
     End Sub
 
     Private Sub Leer_Parametros()
         Dim strPrm As String
 
-        strPrm = "SELECT OpePrm_MesOpe, OpePrm_Tca, OpePrm_AlmCom, OpePrm_NumSuc, OpePrm_Coment, " & _
+        strPrm = "SELECT OpePrm_Tca, OpePrm_AlmCom, OpePrm_NumSuc, OpePrm_Coment, " & _
                  "OpePrm_CtaIva, OpePrm_NomCtaIva, OpePrm_VecFac, OpePrm_VecCom, OpePrm_FecCon1, OpePrm_FecCon2 " & _
                  "FROM OpePrm WHERE OpePrm_Cve = @Cve"
         Try
@@ -46,17 +46,16 @@ Public Class frmAnr_ManParametros
                 cnnBDOpe.Open()
                 Using darPrm As SqlDataReader = cmdPrm.ExecuteReader()
                     If darPrm.Read() Then
-                        cboMes.SelectedIndex = Math.Min(Math.Max(CInt(Val(Texto(darPrm, 0))), 1), 12) - 1
-                        If Not darPrm.IsDBNull(1) Then txtTca.Text = darPrm.GetDecimal(1).ToString("0.0000")
-                        txtAlmCom.Text = Texto(darPrm, 2)
-                        txtNumSuc.Text = Texto(darPrm, 3)
-                        txtComent.Text = Texto(darPrm, 4)
-                        txtCtaIva.Text = Texto(darPrm, 5)
-                        txtNomCtaIva.Text = Texto(darPrm, 6)
-                        strVecFac = Texto(darPrm, 7)
-                        strVecCom = Texto(darPrm, 8)
-                        If Not darPrm.IsDBNull(9) Then dtpFecCon1.Value = darPrm.GetDateTime(9)
-                        If Not darPrm.IsDBNull(10) Then dtpFecCon2.Value = darPrm.GetDateTime(10)
+                        If Not darPrm.IsDBNull(0) Then txtTca.Text = darPrm.GetDecimal(0).ToString("0.0000")
+                        txtAlmCom.Text = Texto(darPrm, 1)
+                        txtNumSuc.Text = Texto(darPrm, 2)
+                        txtComent.Text = Texto(darPrm, 3)
+                        txtCtaIva.Text = Texto(darPrm, 4)
+                        txtNomCtaIva.Text = Texto(darPrm, 5)
+                        strVecFac = Texto(darPrm, 6)
+                        strVecCom = Texto(darPrm, 7)
+                        If Not darPrm.IsDBNull(8) Then dtpFecCon1.Value = darPrm.GetDateTime(8)
+                        If Not darPrm.IsDBNull(9) Then dtpFecCon2.Value = darPrm.GetDateTime(9)
                     End If
                 End Using
             End Using
@@ -69,7 +68,6 @@ Public Class frmAnr_ManParametros
         strVecCom = (strVecCom & "").PadRight(250, "0"c)
         chkIntCnt.Checked = (Mid(strVecFac, 10, 1) = "1")
         chkValFec.Checked = (Mid(strVecCom, 120, 1) = "1")
-        If cboMes.SelectedIndex < 0 Then cboMes.SelectedIndex = 0
     End Sub
 
     Private Function Texto(ByVal darPrm As SqlDataReader, ByVal intCol As Integer) As String
@@ -78,7 +76,6 @@ Public Class frmAnr_ManParametros
     End Function
 
     Private Sub btnGrabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar.Click
-        Dim strMes As String
         Dim decTca As Decimal
         Dim strDatos As String
 
@@ -89,21 +86,19 @@ Public Class frmAnr_ManParametros
             Exit Sub
         End If
 
-        strMes = Format(cboMes.SelectedIndex + 1, "00")
         decTca = CDec(Val(txtTca.Text))
         If txtAlmCom.Text.Trim <> "" Then txtAlmCom.Text = StrDup(3 - Len(txtAlmCom.Text.Trim), "0") & txtAlmCom.Text.Trim
         If txtNumSuc.Text.Trim <> "" Then txtNumSuc.Text = StrDup(3 - Len(txtNumSuc.Text.Trim), "0") & txtNumSuc.Text.Trim
         Mid(strVecFac, 10, 1) = If(chkIntCnt.Checked, "1", "0")
         Mid(strVecCom, 120, 1) = If(chkValFec.Checked, "1", "0")
 
-        strDatos = "UPDATE OpePrm SET OpePrm_MesOpe = @Mes, OpePrm_Tca = @Tca, OpePrm_AlmCom = @AlmCom, " & _
+        strDatos = "UPDATE OpePrm SET OpePrm_Tca = @Tca, OpePrm_AlmCom = @AlmCom, " & _
                    "OpePrm_NumSuc = @NumSuc, OpePrm_Coment = @Coment, OpePrm_CtaIva = @CtaIva, " & _
                    "OpePrm_NomCtaIva = @NomCtaIva, OpePrm_VecFac = @VecFac, OpePrm_VecCom = @VecCom, " & _
                    "OpePrm_FecCon1 = @Fec1, OpePrm_FecCon2 = @Fec2 WHERE OpePrm_Cve = @Cve"
         Try
             Using cnnBDOpe As New SqlConnection(modstrcnnBDOpe)
                 Dim cmdPrm As New SqlCommand(strDatos, cnnBDOpe)
-                cmdPrm.Parameters.AddWithValue("@Mes", strMes)
                 cmdPrm.Parameters.AddWithValue("@Tca", decTca)
                 cmdPrm.Parameters.AddWithValue("@AlmCom", txtAlmCom.Text.Trim)
                 cmdPrm.Parameters.AddWithValue("@NumSuc", txtNumSuc.Text.Trim)
@@ -124,8 +119,6 @@ Public Class frmAnr_ManParametros
         End Try
 
         ' The same globals Leer_Parametros fills from these columns.
-        modMesOpe = strMes
-        modNomMes = cboMes.Text
         modTca = If(decTca = 0, 1, decTca)
         modAlmCom = txtAlmCom.Text.Trim
         mNumSuc = txtNumSuc.Text.Trim

@@ -43,15 +43,13 @@ Public Class AltaInsMpTests
 
     Private Shared Sub Inserta(cve As String, des As String)
         TestEnv.Exec("BDOpe", "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco, OpeIns_Pco, OpeIns_Tip, OpeIns_Upc, " &
-                     "OpeIns_Gpo, OpeIns_Sel, OpeIns_Iva) VALUES (@p0, @p1, 'KG', 10, '0', @p2, '000', @p3, '8')",
+                     "OpeIns_Gpo, OpeIns_Sel, OpeIns_Iva) VALUES (@p0, @p1, 'KG', 10, '0', @p2, '000', @p3, '0')",
                      cve, des, cve, New String("0"c, 100))
     End Sub
 
     Private Shared Sub Catalogos()
-        TestEnv.Exec("BDOpe", "DELETE FROM OpeIva WHERE OpeIva_Clave = '8'")
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeIva VALUES ('8', 16)")
-        TestEnv.Exec("BDOpe", "DELETE FROM OpeTip WHERE OpeTip_Cve = '98'")
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeTip VALUES ('98', 'TIPO DE PRUEBA')")
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeIesp WHERE OpeIesp_Cve = '05'")
+        TestEnv.Exec("BDOpe", "INSERT INTO OpeIesp VALUES ('05', 8)")
         TestEnv.Exec("BDOpe", "DELETE FROM OpeSel WHERE OpeSel_Clave = '003'")
         TestEnv.Exec("BDOpe", "INSERT INTO OpeSel VALUES ('003', 'SELECCION TRES')")
     End Sub
@@ -71,12 +69,14 @@ Public Class AltaInsMpTests
                      f.GuardarToolStripButton.PerformClick()
                      sinDescripcion = f.ErrorProv.GetError(f.txtDes)
                      f.txtDes.Text = "HARINA DE PRUEBA"
-                     tipo = f.cmbTip.FindStringExact("TIPO DE PRUEBA")
+                     tipo = f.cmbTip.FindStringExact("MATERIA PRIMA")   ' seeded by db/BDOpe.sql
                      f.cmbTip.SelectedIndex = tipo
                      f.txtUco.Text = "KG"
                      f.txtPco.Text = "12.5"
-                     f.txtIva.Text = "8"
-                     Assert.Equal("16.00", f.lblIva.Text)
+                     f.txtIva.Text = "0"
+                     Assert.Equal("16.00", f.lblIva.Text)           ' seeded by db/BDOpe.sql
+                     f.txtIesp.Text = "05"
+                     Assert.Equal("8.00", f.lblIesp.Text)
                      Assert.True(f.CheckBox3.Enabled)
                      f.CheckBox3.Checked = True
                      ' Refused: the UPC of another ingredient.
@@ -101,7 +101,7 @@ Public Class AltaInsMpTests
         Assert.Equal(cve, r(4).ToString())       ' no UPC typed: the key stands for it
         Assert.Equal("000", r(5).ToString())
         Assert.Equal("001" & New String("0"c, 97), r(6).ToString())
-        Assert.Equal("8", r(7).ToString())
+        Assert.Equal("0", r(7).ToString())
         Assert.Equal(100, Rows("OpeIfi", cve))
         Assert.Equal(100, Rows("OpeCif", cve))
         Assert.Equal(unexpected, TestEnv.Unexpected.Count)
@@ -120,6 +120,7 @@ Public Class AltaInsMpTests
                      f.txtPreVta.Text = "20"
                      TestEnv.CallPrivate(f, "txtPreVta_LostFocus", f.txtPreVta, EventArgs.Empty)
                      Assert.Equal("50.0", f.lblPorVta.Text)          ' cost as % of the price
+                     Assert.Equal("23.20", f.lblPreVtaIva.Text)      ' with the 16 % of VAT table 0
                      f.GuardarToolStripButton.PerformClick()
                  End Sub)
         Dim r = TestEnv.Table("BDOpe", "SELECT OpeIns_Des, OpeIns_Pve, OpeIns_Pco FROM OpeIns WHERE OpeIns_Cve = @p0", cve)

@@ -176,8 +176,6 @@ Public Class JobTestsA
     Public Sub IngredientCostVersionIsRegisteredModifiedAndDeleted()
         For Each q In {"DELETE FROM OpeStk WHERE OpeStk_Ins = '195301'", "DELETE FROM OpeIns WHERE OpeIns_Cve = '195301'",
                        "DELETE FROM OpeIfi WHERE OpeIfi_Ins = '195301'", "DELETE FROM OpeCif WHERE OpeCif_Ins = '195301'",
-                       "DELETE FROM OpeTip WHERE OpeTip_Cve = '01'", "INSERT INTO OpeTip VALUES ('01', 'MATERIA PRIMA')",
-                       "DELETE FROM OpeIva WHERE OpeIva_Clave = '7'", "INSERT INTO OpeIva VALUES ('7', 16)",
                        "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '953'", "INSERT INTO OpeGpo VALUES ('953', 'ACEITES', NULL, NULL)",
                        "DELETE FROM OpeSel WHERE translate(OpeSel_Clave, '0123456789', '') <> ''"} ' the form indexes its check boxes by selection number
             TestEnv.Exec("BDOpe", q)
@@ -207,9 +205,9 @@ Public Class JobTestsA
             f.txtFco.Text = "2.5"
             Key(f, "txtFco_KeyDown", f.txtFco)
             f.txtGpo.Text = "953"
-            f.txtIva.Text = "7"
+            f.txtIva.Text = "0"
             f.GuardarToolStripButton.PerformClick()
-            Assert.Equal("ACEITE LT 12.50 5.00 2.50 953 7", ins())
+            Assert.Equal("ACEITE LT 12.50 5.00 2.50 953 0", ins())
             Assert.Equal(100, filas("OpeIfi"))
             Assert.Equal(100, filas("OpeCif"))
             f.txtIns.Text = "95301"
@@ -218,7 +216,7 @@ Public Class JobTestsA
             f.txtPco.Text = "20"
             Key(f, "txtPco_KeyDown", f.txtPco)
             f.GuardarToolStripButton.PerformClick()
-            Assert.Equal("ACEITE DE OLIVA LT 20.00 8.00 2.50 953 7", ins())
+            Assert.Equal("ACEITE DE OLIVA LT 20.00 8.00 2.50 953 0", ins())
             ' Used in a recipe: deletion is refused; once free, it is deleted with its rows.
             TestEnv.Exec("BDOpe", "INSERT INTO OpeStk (OpeStk_Gpo, OpeStk_Ins) VALUES ('953', '195301')")
             f.txtIns.Text = "95301"

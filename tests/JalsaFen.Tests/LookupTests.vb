@@ -118,13 +118,10 @@ Public Class LookupTests
 
     <Fact>
     Public Sub ConsultarIvas_HandsTheVatTable()
-        TestEnv.Exec("BDOpe", "DELETE FROM OpeIva WHERE OpeIva_Clave = 'Z'")
-        TestEnv.Exec("BDOpe", "INSERT INTO OpeIva VALUES ('Z', 16)")
         TestEnv.Ui(Sub()
                        TestEnv.SignIn()
-                       Dim row = CInt(TestEnv.Scalar("BDOpe", "SELECT COUNT(*) FROM OpeIva WHERE OpeIva_Clave < 'Z'"))
-                       Pick(New frmAnr_ConsultarIvas, Nothing, row)
-                       Assert.Equal("Z", modClaveIva)
+                       Assert.Equal(3, Pick(New frmAnr_ConsultarIvas, Nothing, 1))   ' the tables seeded by db/BDOpe.sql
+                       Assert.Equal("1", modClaveIva)
                    End Sub)
     End Sub
 
