@@ -461,9 +461,9 @@ Partial Public Class frmAnr_ConsultarDocs2
             For intI = 0 To davDoc.Count - 1
                 PBar1.PerformStep()
                 Try
-                    ' Rows are taken by index from the table while the count comes from the view.
-                    ' The two agree only while davDoc has no filter.
-                    dr1 = dasDoc.Tables("tabDoc").Rows(intI)
+                    ' Rows are taken by index from the view, like the count, so a filter on davDoc
+                    ' keeps them in step.
+                    dr1 = davDoc(intI).Row
                     Try
                         strClave = dr1.Item("aCve")
                         ' Se emplea la Vista vwMov

@@ -62,11 +62,13 @@ Public Class frmAnr_ImpReportes
                 ' No report class of the project is made for the document reprints. CyrRendimiento2
                 ' is the movement document whose parameters (importe en texto, moneda, iva,
                 ' reimpresión, póliza, almacenes, mensajes de traspaso) and lines (aIns, aTxt, aCan,
-                ' aUni, aExt...) are those the reprint hands over.
+                ' aUni, aExt...) are those the reprint hands over. It passes only what the reprint
+                ' sets: no yield header (those globals belong to the last yield form), and the
+                ' destination warehouse only for transfers (T and R, report 29).
                 rptReporte = New CyrRendimiento2
                 Asignar_Parametros("NombreEmpresa", "ImporteTexto", "Mensaje", "Moneda", "Iva", "Reimpresion", "Poliza", _
-                    "AlmO", "AlmD", "AlmOdes", "AlmDdes", "MsgTraspaso", "MsgTipoTra", "Insumox", "DescX", "CantX", "UnidX", _
-                    "UnitarioX", "TotalX", "UnitarioY", "PorcRec", "PorcMer", "CantY", "TotalY", "CantY2", "Folio", "FechaImp")
+                    "AlmO", "AlmOdes", "MsgTraspaso", "MsgTipoTra")
+                If modRep = 29 Then Asignar_Parametros("AlmD", "AlmDdes")
             Case Else
                 ' The labels (14) have no report class in the project and none comes close (one or
                 ' two labels per row with their QR image): a plain ReportDocument takes their rows.

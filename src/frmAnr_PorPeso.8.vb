@@ -449,6 +449,54 @@ Partial Public Class frmAnr_PorPeso
         txtAld.Focus()
     End Sub
 
+    Private Sub mnuConAlm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConAlm.Click
+        Dim frmAnr_ConsultaAlmacen1 As New frmAnr_ConsultaAlmacen
+        frmAnr_ConsultaAlmacen1.ShowDialog()
+        If modClaveAlm = "" Then
+            txtAlm.Focus()
+        Else
+            txtAlm.Text = modClaveAlm
+            txtAld.Focus()
+        End If
+    End Sub
+
+    Private Sub mnuAltAlm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAltAlm.Click
+        Dim frmAnr_AltaAlmacen1 As New frmAnr_AltaAlmacen
+        frmAnr_AltaAlmacen1.ShowDialog()
+        txtAlm.Focus()
+    End Sub
+
+    Private Sub mnuConIns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConIns.Click
+        If Len(txtTipIns.Text) = 0 Then
+            modTip = 4
+        Else
+            modTip = CInt(Val(txtTipIns.Text))
+        End If
+        modTipIns = 0
+        Dim frmAnr_ConsultaInsumos1 As New frmAnr_ConsultaInsumos
+        frmAnr_ConsultaInsumos1.ShowDialog()
+        If modClaveIns = "" Then
+            txtIns.Focus()
+        Else
+            ' txtIns_TextChanged lee el insumo y le da el costo del kilo recuperado.
+            txtTipIns.Text = Mid(modClaveIns, 1, 1)
+            txtIns.Text = Mid(modClaveIns, 2)
+        End If
+    End Sub
+
+    Private Sub mnuAltIns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAltIns.Click
+        Cursor.Current = Cursors.WaitCursor
+        If Mid(modVecCom, 47, 1) = "1" Then
+            Dim frmAnr_AltaInsMpCto1 As New frmAnr_AltaInsMpCto
+            frmAnr_AltaInsMpCto1.ShowDialog()
+        Else
+            Dim frmAnr_AltaInsMp1 As New frmAnr_AltaInsMp
+            frmAnr_AltaInsMp1.ShowDialog()
+        End If
+        txtTipIns.Focus()
+        Cursor.Current = Cursors.Default
+    End Sub
+
     Private Sub mnuConDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConDoc.Click
         Cursor.Current = Cursors.WaitCursor
         modStaRep = 1

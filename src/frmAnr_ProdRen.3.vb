@@ -306,6 +306,7 @@ Partial Public Class frmAnr_ProdRen
         mInsumo = modInsumoX & " " & strNomIns
         modClavePol = strClavePol
         mRep = 0
+        mPdf = "1"  ' saved as PDF in the yields folder, as the yield forms' Guardar does
         modRep = 5  '5=Rendimiento a porción
         ' ShowDialog blocks, so the activity log is written only after the report window closes.
         Dim frm As New frmAnr_ImpReportes()

@@ -189,16 +189,17 @@ Public Class JobTestsB
         Assert.Empty(TestEnv.Unexpected)
     End Sub
 
-    ''' <summary>Reportes › Consultar documentos: the two documents of a yield (folio 98200001), and
-    ''' the lines and label count of the chosen one.</summary>
+    ''' <summary>Reportes › Consultar documentos: the two documents of a yield (folio 98200001), the
+    ''' lines and label count of the chosen one, and their totals while the folio filter is on.</summary>
     <Fact>
     Public Sub DocumentsOfAYieldAreConsulted()
         Datos("82")
-        For Each d In {"9821822|M|821|822|182101|2", "10822821|I|822|821|182103|3"}
+        ' A document of another folio comes first, outside the filter.
+        For Each d In {"9821822|M|821|822|182101|5|98200000", "9821822|M|821|822|182101|2|98200001", "10822821|I|822|821|182103|3|98200001"}
             Dim c = d.Split("|"c)
             TestEnv.Exec("BDOpe", "INSERT INTO OpeDoc (OpeDoc_Cve, OpeDoc_Tip, OpeDoc_Fac, OpeDoc_Nom, OpeDoc_Alo, OpeDoc_Ald, OpeDoc_Fec, OpeDoc_Tca, OpeDoc_Iva, OpeDoc_Mon) " &
-                         "VALUES (@p0, @p1, '98200001', 'Rendimiento tipo 3', @p2, @p3, @p4, 1, 0, '0')", c(0) & "98200001", c(1), c(2), c(3), Today)
-            TestEnv.Exec("BDOpe", "INSERT INTO OpeMov VALUES (@p0, @p1, @p2, 10, 10, 0, 0, 'LINEA')", c(0) & "98200001", c(4), CDec(c(5)))
+                         "VALUES (@p0, @p1, @p5, 'Rendimiento tipo 3', @p2, @p3, @p4, 1, 0, '0')", c(0) & c(6), c(1), c(2), c(3), Today, c(6))
+            TestEnv.Exec("BDOpe", "INSERT INTO OpeMov VALUES (@p0, @p1, @p2, 10, 10, 0, 0, 'LINEA')", c(0) & c(6), c(4), CDec(c(5)))
         Next
         Dim vistos As New List(Of String)
         TestEnv.Ui(Sub()
@@ -212,9 +213,11 @@ Public Class JobTestsB
                                   TestEnv.CallPrivate(f, "grdDoc_Click", f.grdDoc, EventArgs.Empty)
                                   vistos.Add(String.Join(",", CType(f.grdCdx.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) S(r("aIns")) & "x" & S(r("aCan")))))
                                   vistos.Add(f.lblEti.Text)
+                                  f.CalcularToolStripButton1.PerformClick()
+                                  vistos.Add(String.Join(",", docs.Cast(Of DataRowView).Select(Function(r) S(r("aTip")) & S(r("aSub")) & "/" & S(r("aTot"))).OrderBy(Function(x) x)))
                               End Sub, Sub() menu.RepConsultarDocumentosToolStripMenuItem.PerformClick())
                    End Sub)
-        Assert.Equal({"I1082282198200001,M982182298200001", "182103x3", "3"}, vistos)
+        Assert.Equal({"I1082282198200001,M982182298200001", "182103x3", "3", "I30/30,M20/20"}, vistos)
         Assert.Empty(TestEnv.Unexpected)
     End Sub
 
@@ -251,6 +254,10 @@ Public Class JobTestsB
                                       pasos = {f.lblFol.Text, f.lblIns.Text, f.lblCan.Text, f.lblRec.Text, f.lblMerma.Text, f.lblPorc.Text, f.lblTot.Text,
                                                f.lblCtoUniPes.Text, f.lblPesPorUni.Text, f.lblCtoPorUni.Text}
                                       TestEnv.ExpectMessage(msgs, DialogResult.Yes)
+                                      mPdf = Nothing   ' a fresh session: no yield form has saved or printed yet
+                                      For Each viejo In IO.Directory.GetFiles(mPathPdf, "3_*_183103 HAMBURGUESA.pdf")
+                                          IO.File.Delete(viejo)
+                                      Next
                                       TestEnv.Expect(Sub(r)
                                                          rep = New Object() {r.Form.GetType().Name, modRep, mRep, mTipo, modFol, modDataView.Count, modInsumoX,
                                                                              modCantX, modUnitarioX, modCantY, modAlo, modAld, modClavePol}.Select(AddressOf S).ToArray()
@@ -268,6 +275,8 @@ Public Class JobTestsB
         Dim folio = ren(0), pol = rep(12)
         Assert.Equal({"183103", "HAMBURGUESA", "KILO", "16", "44.2857", "40", "KILO", "15.5", "2", "12.5", "831", "832", "2"}, ren.Skip(2))
         Assert.Equal({"frmAnr_ImpReportes", "5", "0", "3", folio, "2", "183103", "40", "15.5", "14", "831", "832"}, rep.Take(12))
+        ' Saved as PDF in the yields folder: type 3, date, folio and item.
+        Assert.True(IO.File.Exists(mPathPdf & "3_" & Format(Today, "yyyy-MM-dd") & "_" & folio & "_183103 HAMBURGUESA.pdf"))
         ' The recipe of 4 batches leaves with the "9" document, the 40 burgers enter with the "10" one.
         Dim m = "9831832" & folio, i = "10832831" & folio
         Assert.Equal({m & "|M|" & pol, i & "|I|" & pol},

@@ -187,6 +187,8 @@ Public Class ReportTests
         Dim importe As String = Nothing
         TestEnv.Ui(Sub()
                        Dim f = OpenDocument()
+                       ' The header the last production left.
+                       modFol = "00000003" : modInsumoX = "183103" : modCantX = 10 : modAld = "832" : modAldDes = "DESTINO 832"
                        ExpectReport()
                        f.ImprimirToolStripButton.PerformClick()
                        importe = f.lblImporteTexto.Text
@@ -197,6 +199,9 @@ Public Class ReportTests
                      {rpt.ParameterValue("Reimpresion"), rpt.ParameterValue("Moneda"), rpt.ParameterValue("Poliza"),
                       rpt.ParameterValue("AlmO"), rpt.ParameterValue("AlmOdes"), rpt.ParameterValue("ImporteTexto")})
         Assert.EndsWith(" M.N.)", importe)
+        ' Only what the reprint sets: no yield header, and no destination for a document of type M.
+        Assert.Equal(New Object() {Nothing, Nothing, Nothing, Nothing, Nothing},
+                     {rpt.ParameterValue("Folio"), rpt.ParameterValue("Insumox"), rpt.ParameterValue("CantX"), rpt.ParameterValue("AlmD"), rpt.ParameterValue("AlmDdes")})
         Assert.Empty(TestEnv.Unexpected)
     End Sub
 

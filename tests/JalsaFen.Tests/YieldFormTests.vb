@@ -87,13 +87,28 @@ Public Class YieldFormTests
 
     ''' <summary>Right click on the outputs, "Consultar agrupaciones": group GRUPO PRUEBA p.</summary>
     Private Shared Sub Agrupacion(p As String, mnuConGpo As MenuItem)
-        TestEnv.Expect(Sub(g)
-                           Dim gpo = CType(g.Form, frmAnr_ConsultarAgrupaciones)
-                           gpo.txtNombre.Text = "GRUPO PRUEBA " & p
-                           gpo.InsertarToolStripButton.PerformClick()
-                       End Sub)
-        mnuConGpo.PerformClick()
+        Consulta(mnuConGpo, "GRUPO PRUEBA " & p)
     End Sub
+
+    ''' <summary>A lookup of a context menu: the first row that buscar finds is handed back.</summary>
+    Private Shared Sub Consulta(item As MenuItem, buscar As String)
+        TestEnv.Expect(Sub(d)
+                           CType(C(d.Form, "txtNombre"), TextBox).Text = buscar
+                           TestEnv.CallPrivate(d.Form, "InsertarToolStripButton_Click", Nothing, EventArgs.Empty)
+                       End Sub)
+        item.PerformClick()
+    End Sub
+
+    ''' <summary>An "Alta de ..." item of a context menu: the name of the form it opens, closed as it is.</summary>
+    Private Shared Function Alta(item As MenuItem) As String
+        Dim nombre As String = Nothing
+        TestEnv.Expect(Sub(d)
+                           nombre = d.Form.GetType().Name
+                           d.Answer(DialogResult.Cancel)
+                       End Sub)
+        item.PerformClick()
+        Return nombre
+    End Function
 
     ''' <summary>Guardar; the report dialog is answered and the globals it reads are kept.</summary>
     Private Shared Function Guardar(guardarBtn As ToolStripButton) As String()
@@ -218,21 +233,21 @@ Public Class YieldFormTests
     End Sub
 
     <Fact>
-    Public Sub PorPesoRecordsOutputRowsTypedByHandFromATypedOrigin()
+    Public Sub PorPesoRecordsOutputRowsFromItsMenusAndByHand()
         Datos("89")
         Dim folio = (FolioRen() + 1).ToString("00000000")
-        Dim pasos As Object() = Nothing, aloDes As String = Nothing
+        Dim pasos As Object() = Nothing, aloDes As String = Nothing, altas As String() = Nothing
         Abrir("89", True, Sub(frm)
                               Dim f = CType(frm, frmAnr_PorPeso)
-                              ' Esc in the destination goes back to the origin, typed anew: its name is shown.
+                              ' Esc in the destination goes back to the origin, taken anew from its lookup: its name is shown.
                               Key(f, "txtAld_KeyUp", f.txtAld, Keys.Escape)
                               f.txtAlm.Text = ""
-                              f.txtAlm.Text = "891"
+                              Consulta(f.mnuConAlm, "891")
                               pasos = {f.lblAlm.Text, f.txtAlm.Enabled, f.txtAld.Enabled}
                               Analiza(f, "89", "8")
-                              ' Outputs typed by hand, at the recovered kilo's cost; a zero weight is refused, then corrected.
-                              f.txtTipIns.Text = "1"
-                              f.txtIns.Text = "89102"
+                              ' Outputs at the recovered kilo's cost, the first from the lookup of its menu; a zero
+                              ' weight is refused, then corrected.
+                              Consulta(f.mnuConIns, "189102")
                               f.txtCan.Text = "0"
                               Key(f, "txtCan_KeyDown", f.txtCan)
                               pasos = pasos.Concat({f.ErrorProv.GetError(f.txtCan), CType(f.grdCdx.DataSource, DataView).Count, f.txtUni.Text}).ToArray()
@@ -245,9 +260,12 @@ Public Class YieldFormTests
                               pasos = pasos.Concat({f.lblReg.Text, f.lblTot.Text, f.lblTotPeso.Text, f.lblDebe.Text}).ToArray()
                               Guardar(f.GuardarToolStripButton)
                               aloDes = modAloDes
+                              ' The "Alta de ..." items of both menus open their forms.
+                              altas = {Alta(f.mnuAltAlm), Alta(f.mnuAltIns)}
                           End Sub)
         Assert.Equal(New Object() {"ORIGEN 891", False, True, "Debe indicar un importe", 0, "62.5000", "2", "500.00", "8.0000", "500.00"}, pasos)
         Assert.Equal("ORIGEN 891", aloDes)
+        Assert.Equal({"frmAnr_AltaAlmacen", "frmAnr_AltaInsMp"}, altas)
         Dim movs = TestEnv.Table("BDOpe", "SELECT OpeMov_Ins, OpeMov_Can, OpeMov_Uni, OpeMov_Pes FROM OpeMov WHERE OpeMov_Cve = @p0 ORDER BY OpeMov_Ins", "10892891" & folio)
         Assert.Equal({"189102|5|62.5|5", "189103|3|62.5|3"}, movs.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(AddressOf S))).ToArray())
         Dim pol = TestEnv.Scalar("BDOpe", "SELECT OpeDoc_Pol FROM OpeDoc WHERE OpeDoc_Cve = @p0", "10892891" & folio)
