@@ -478,8 +478,10 @@ Partial Public Class frmAnr_PorPeso
         If modClaveIns = "" Then
             txtIns.Focus()
         Else
-            ' txtIns_TextChanged lee el insumo y le da el costo del kilo recuperado.
+            ' txtIns_TextChanged lee el insumo y le da el costo del kilo recuperado;
+            ' se limpia antes para que lo lea aunque solo cambie el tipo.
             txtTipIns.Text = Mid(modClaveIns, 1, 1)
+            txtIns.Text = ""
             txtIns.Text = Mid(modClaveIns, 2)
         End If
     End Sub

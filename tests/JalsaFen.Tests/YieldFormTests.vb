@@ -25,17 +25,17 @@ Public Class YieldFormTests
         For Each stmt In {"DELETE FROM OpeMov WHERE OpeMov_Cve IN (SELECT OpeDoc_Cve FROM OpeDoc WHERE OpeDoc_Alo IN (@p0, @p1))",
                          "DELETE FROM OpeDoc WHERE OpeDoc_Alo IN (@p0, @p1)", "DELETE FROM OpeRen WHERE OpeRen_Alo = @p0",
                          "DELETE FROM OpeAlm WHERE OpeAlm_Clave IN (@p0, @p1)", "DELETE FROM OpeStk WHERE OpeStk_Gpo = @p0",
-                         "DELETE FROM OpeGpo WHERE OpeGpo_Clave = @p0", "DELETE FROM OpeIns WHERE OpeIns_Cve IN ('1' || @p0 || '01', '1' || @p0 || '02', '1' || @p0 || '03')"}
+                         "DELETE FROM OpeGpo WHERE OpeGpo_Clave = @p0", "DELETE FROM OpeIns WHERE OpeIns_Cve IN ('1' || @p0 || '01', '1' || @p0 || '02', '1' || @p0 || '03', '0' || @p0 || '02')"}
             TestEnv.Exec("BDOpe", stmt, p & "1", p & "2")
         Next
         For Each alm In {p & "1|ORIGEN", p & "2|DESTINO"}
             Dim c = alm.Split("|"c)
             TestEnv.Exec("BDOpe", "INSERT INTO OpeAlm VALUES (@p0, @p1, @p2, @p3)", c(0), c(1) & " " & c(0), "1150 0001 " & c(0) & "0 0000", "INVENTARIO " & c(0))
         Next
-        For Each ins In {"101|RES EN CANAL|50", "102|FILETE|0", "103|MOLIDA|0"}
+        For Each ins In {"1101|RES EN CANAL|50", "1102|FILETE|0", "1103|MOLIDA|0", "0102|REFRESCO|0"}
             Dim c = ins.Split("|"c)
             TestEnv.Exec("BDOpe", "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco, OpeIns_Pco, OpeIns_Fco, OpeIns_Iva) VALUES (@p0, @p1, 'KILO', @p2, 1, '1')",
-                         "1" & p & c(0), c(1), CDec(c(2)))
+                         Left(c(0), 1) & p & Mid(c(0), 2), c(1), CDec(c(2)))
         Next
         TestEnv.Exec("BDOpe", "INSERT INTO OpeGpo VALUES (@p0, @p1, NULL, 0)", p & "1", "GRUPO PRUEBA " & p)
         TestEnv.Exec("BDOpe", "INSERT INTO OpeStk (OpeStk_Gpo, OpeStk_Ins, OpeStk_Max, OpeStk_Pes) VALUES (@p0, @p1, 1, 5), (@p0, @p2, 1, 3)",
@@ -245,9 +245,13 @@ Public Class YieldFormTests
                               Consulta(f.mnuConAlm, "891")
                               pasos = {f.lblAlm.Text, f.txtAlm.Enabled, f.txtAld.Enabled}
                               Analiza(f, "89", "8")
-                              ' Outputs at the recovered kilo's cost, the first from the lookup of its menu; a zero
-                              ' weight is refused, then corrected.
+                              ' Outputs at the recovered kilo's cost, the first from the lookup of its menu (it is read
+                              ' although only its type differs from the one shown); a zero weight is refused, then corrected.
+                              f.txtTipIns.Text = "0"
+                              f.txtIns.Text = "89102"
+                              f.txtTipIns.Text = ""
                               Consulta(f.mnuConIns, "189102")
+                              pasos = pasos.Concat({f.lblIns.Text}).ToArray()
                               f.txtCan.Text = "0"
                               Key(f, "txtCan_KeyDown", f.txtCan)
                               pasos = pasos.Concat({f.ErrorProv.GetError(f.txtCan), CType(f.grdCdx.DataSource, DataView).Count, f.txtUni.Text}).ToArray()
@@ -263,7 +267,7 @@ Public Class YieldFormTests
                               ' The "Alta de ..." items of both menus open their forms.
                               altas = {Alta(f.mnuAltAlm), Alta(f.mnuAltIns)}
                           End Sub)
-        Assert.Equal(New Object() {"ORIGEN 891", False, True, "Debe indicar un importe", 0, "62.5000", "2", "500.00", "8.0000", "500.00"}, pasos)
+        Assert.Equal(New Object() {"ORIGEN 891", False, True, "FILETE", "Debe indicar un importe", 0, "62.5000", "2", "500.00", "8.0000", "500.00"}, pasos)
         Assert.Equal("ORIGEN 891", aloDes)
         Assert.Equal({"frmAnr_AltaAlmacen", "frmAnr_AltaInsMp"}, altas)
         Dim movs = TestEnv.Table("BDOpe", "SELECT OpeMov_Ins, OpeMov_Can, OpeMov_Uni, OpeMov_Pes FROM OpeMov WHERE OpeMov_Cve = @p0 ORDER BY OpeMov_Ins", "10892891" & folio)
