@@ -29,6 +29,7 @@ Public Class claseCtoPrm
         'Costo promedio
         cnnBDCtoPrm.ConnectionString = modstrcnnBDOpe
         cnnBDCtoPrm.Open()
+        Try
 
         ' Must run before the movement queries, because they splice strFilEnt and strFilSal into
         ' their SQL.
@@ -40,10 +41,10 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Cve", ParametroStr(mClave))
         Try
             ' A SUM over no rows returns DBNull, which fails conversion to Decimal. The Catch then
-            ' sets the value to Nothing, which is zero. Any other query error is also read as
-            ' zero.
+            ' sets the value to Nothing, which is zero. Any other query error is passed to the
+            ' caller.
             decCanInvIni = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCanInvIni = Nothing
         End Try
         'obtener el costo inicial
@@ -52,7 +53,7 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Cve", ParametroStr(mClave))
         Try
             decCtoInvIni = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCtoInvIni = Nothing
         End Try
         ' The initial cost row holds a unit cost, so it is turned into a total here. For example,
@@ -66,7 +67,7 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Alo", ParametroStr(mAlm))
         Try
             decCanEnt = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCanEnt = Nothing
         End Try
         'obtener el costo de entrada
@@ -76,7 +77,7 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Alo", ParametroStr(mAlm))
         Try
             decCtoEnt = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCtoEnt = Nothing
         End Try
         'Salidas
@@ -87,7 +88,7 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Alo", ParametroStr(mAlm))
         Try
             decCanSal = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCanSal = Nothing
         End Try
         'obtener el costo de salida
@@ -97,7 +98,7 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Alo", ParametroStr(mAlm))
         Try
             decCtoSal = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCtoSal = Nothing
         End Try
         'Compras
@@ -108,7 +109,7 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Alo", ParametroStr(mAlm))
         Try
             decCanCom = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCanCom = Nothing
         End Try
         'obtener el costo de compras()
@@ -118,7 +119,7 @@ Public Class claseCtoPrm
         cmdCtoPrm.Parameters.AddWithValue("@Alo", ParametroStr(mAlm))
         Try
             decCtoCom = cmdCtoPrm.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decCtoCom = Nothing
         End Try
         'Existencia
@@ -146,8 +147,10 @@ Public Class claseCtoPrm
             mDecCtoPrmAnu = Nothing
         End If
 
-        cnnBDCtoPrm.Close()
-        cnnBDCtoPrm.Dispose()
+        Finally
+            cnnBDCtoPrm.Close()
+            cnnBDCtoPrm.Dispose()
+        End Try
 
     End Sub
 
