@@ -48,6 +48,12 @@ Public Class claseImporteAtexto
         ' Adds half a cent and truncates to round the cents. For example, a fraction of 0.07 gives
         ' Int(7.5) = 7, padded to "07" below.
         DblDecimal = Int(100 * (Clase_DblImporte - DblEntero + 0.005))
+        If DblDecimal >= 100 Then
+            DblDecimal = 0
+            DblEntero = DblEntero + 1
+            StrEntero = Mid(Str(DblEntero), 2)
+            IntLongEntero = Len(StrEntero)
+        End If
         StrDecimal = Mid(Str(DblDecimal), 2)
         'Redondear a dos posiciones parte decimal.
         Select Case Len(StrDecimal)
@@ -63,6 +69,7 @@ Public Class claseImporteAtexto
         'Ejecutador para converción de la parte entera a texto.
         If IntLongEntero > 9 Then
             IntMensaje = 1 'El importe no debe de ser mayor a 999,999,999.99.
+            Clase_StrImporte = ""
             ExhibeMensaje()
         Else
             If IntLongEntero > 3 Then
