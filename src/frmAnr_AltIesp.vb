@@ -110,8 +110,8 @@ Public Class frmAnr_AltIesp
     Private Sub txtIesp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIesp.KeyDown
         If e.KeyCode = Keys.Enter Then
             Try
-                ' Save writes decIesp, not the text box. decIesp changes only here and in
-                ' Leer_Iesp, so typed text counts only after Enter.
+                ' Save writes decIesp, not the text box. Proceso_grabar runs this same step
+                ' before writing, so typed text counts even without Enter.
                 decIesp = CDec(txtIesp.Text)
                 ' Only the upper bound is checked. "99.9999" is the largest value that fits the
                 ' MaxLength of 7 in "#0.0000" form.
@@ -214,7 +214,7 @@ Public Class frmAnr_AltIesp
         Finally
             cmdIesp.Dispose()
             dapIesp.Dispose()
-            darIesp.Close()
+            If darIesp IsNot Nothing Then darIesp.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -224,6 +224,13 @@ Public Class frmAnr_AltIesp
 
         'Antes de guardar, validamos los campos
         If ValidaDesc() = False Then
+            txtIesp.Focus()
+            Exit Sub
+        End If
+
+        'Toma la tasa capturada aunque no se haya oprimido Enter
+        Call txtIesp_KeyDown(txtIesp, New System.Windows.Forms.KeyEventArgs(Keys.Enter))
+        If ErrorProv.GetError(txtIesp) <> "" Then
             txtIesp.Focus()
             Exit Sub
         End If
@@ -322,7 +329,7 @@ Public Class frmAnr_AltIesp
         Finally
             cmdIesp.Dispose()
             dapIesp.Dispose()
-            darIesp.Close()
+            If darIesp IsNot Nothing Then darIesp.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -334,11 +341,11 @@ Public Class frmAnr_AltIesp
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.Parameters.AddRange(parDatos)
-            ' Errors are shown here and not rethrown, so the caller goes on to Registra_seguridad
+            ' Errors go back to the caller, which shows them and skips Registra_seguridad
             ' after a failed command.
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
