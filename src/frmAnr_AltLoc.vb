@@ -97,7 +97,7 @@ Public Class frmAnr_AltLoc
 
     Private Sub txtCve_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCve.TextChanged
         ' Runs once the single allowed character is typed. Fields are enabled and the row is read
-        ' before the range check, which only sets or clears the error marker.
+        ' before the range check; an invalid key sets the error marker and disables them again.
         If Len(txtCve.Text) = txtCve.MaxLength Then
             Call Proceso_clavePos()
             ' This is a string comparison on one character. It also rejects Unicode digits that
@@ -105,6 +105,7 @@ Public Class frmAnr_AltLoc
             If txtCve.Text < "0" Or txtCve.Text > "9" Then
                 Beep()
                 ErrorProv.SetError(txtCve, "Valor inválido.  Permitido sólo de 0-9")
+                Call ActivarInactivar_campos(False)
                 txtCve.Focus()
             Else
                 ErrorProv.SetError(txtCve, "")
@@ -207,7 +208,7 @@ Public Class frmAnr_AltLoc
         Finally
             cmdPos.Dispose()
             dapPos.Dispose()
-            darPos.Close()
+            If darPos IsNot Nothing Then darPos.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -233,12 +234,13 @@ Public Class frmAnr_AltLoc
                 parDatos.Add(New SqlParameter("@Des", ValorParam(txtDesc.Text)))
                 parDatos.Add(New SqlParameter("@Cve", ValorParam(txtCve.Text)))
                 Call Actualiza_datos()
+                If bolError Then Exit Try
 
                 strTipo = "M"
                 strActividad = "Modificación: Localización, " & txtCve.Text & "  " & txtDesc.Text.Trim()
 
-                ' Actualiza_datos catches and shows its own errors, so the security log entry is
-                ' written whether or not the statement succeeded.
+                ' Actualiza_datos catches and shows its own errors and sets bolError, so the
+                ' security log entry is written only when the statement succeeded.
                 Call Registra_seguridad()
 
                 Beep()
@@ -256,6 +258,7 @@ Public Class frmAnr_AltLoc
                 parDatos.Add(New SqlParameter("@Cve", ValorParam(txtCve.Text)))
                 parDatos.Add(New SqlParameter("@Des", ValorParam(txtDesc.Text)))
                 Call Actualiza_datos()
+                If bolError Then Exit Try
 
                 strTipo = "A"
                 strActividad = "Alta: Localización, " & txtCve.Text & "  " & txtDesc.Text.Trim()
@@ -294,6 +297,7 @@ Public Class frmAnr_AltLoc
                 strDatos = strPos
                 parDatos.Add(New SqlParameter("@Cve", ValorParam(txtCve.Text)))
                 Call Actualiza_datos()
+                If bolError Then Exit Try
 
                 strTipo = "B"
                 strActividad = "Baja: Localización, " & txtCve.Text & "  " & txtDesc.Text.Trim()
@@ -368,9 +372,10 @@ Public Class frmAnr_AltLoc
 
     ''' <summary>
     ''' Runs strDatos with the parameters collected in parDatos. Errors are shown here and not
-    ''' passed to the caller.
+    ''' passed to the caller; bolError is set True when the statement fails.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
@@ -380,6 +385,7 @@ Public Class frmAnr_AltLoc
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
