@@ -200,6 +200,7 @@ Partial Public Class frmAnr_AltaInsMp
                 txtcc4x.Text = StrDup(4 - Len(txtcc4x.Text), "0") & txtcc4x.Text
             ElseIf intLong = txtcc4x.MaxLength Then
                 Verifica_Ccx()
+                lblSub3x.Text = Trim(strDesc)
             End If
         End If
     End Sub
@@ -435,6 +436,7 @@ Partial Public Class frmAnr_AltaInsMp
 
             Dim forma As New frmAnr_CatCtaDesMay
             forma.ShowDialog()
+            forma.Dispose()
 
             ' An empty key means nothing was chosen in the catalog dialog.
             If modClaveCnt = "" Then
