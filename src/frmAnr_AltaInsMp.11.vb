@@ -74,7 +74,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
             cmdInsBas.Dispose()
             dapInsBas.Dispose()
-            darInsBas.Close()
+            If darInsBas IsNot Nothing Then darInsBas.Close()
             cnnBDOpeInsBas.Close()
             cnnBDOpeInsBas.Dispose()
         End Try
@@ -344,7 +344,6 @@ Partial Public Class frmAnr_AltaInsMp
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
         System.Diagnostics.Process.Start("https://www.youtube.com/watch?v=fKTMmWWvD0A&feature=youtu.be")
         Windows.Forms.Cursor.Current = Cursors.Default
-        Windows.Forms.Cursor.Current = Cursors.WaitCursor
     End Sub
 
     Private Sub UnidadesSatStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnidadesSatStripButton3.Click
