@@ -146,13 +146,14 @@ Partial Public Class frmAnr_AltaInsMp
                     ' Text that cannot be converted is treated as a cost of 0.
                     decPco = 0
                 End Try
-                If chkDls.Checked = True Then
+                If chkDls.Checked = True And txtPco.Modified Then
                     ' decPcd0 keeps the cost in dollars before it is converted with modTca. The
                     ' text box then shows the local-currency cost with four decimals.
                     decPcd0 = decPco
                     decPco = decPco * modTca
                 End If
                 txtPco.Text = Format(decPco, "#,###,##0.0000")
+                txtPco.Modified = False
 
             End If
         End If
@@ -348,14 +349,14 @@ Partial Public Class frmAnr_AltaInsMp
         Catch ex As Exception
             decPreVta = 0
         End Try
-        If chkDls.Checked = True Then
+        If chkDls.Checked = True And txtPreVta.Modified Then
             ' decPvd1 keeps the amount as typed in dollars. The price is then converted with
             ' modTca before tax is removed, so the order is dollars, then local currency, then net
             ' of tax.
             decPvd1 = decPreVta
             decPreVta = decPreVta * modTca
         End If
-        If chkIva.Checked = True Then
+        If chkIva.Checked = True And txtPreVta.Modified Then
             Try
                 ' Strips tax from the entered price when chkIva is checked, so the stored price is
                 ' net of tax. With a rate of 16, 116.00 becomes 100.00. Any failure in the
@@ -366,6 +367,7 @@ Partial Public Class frmAnr_AltaInsMp
             End Try
         End If
         txtPreVta.Text = Format(decPreVta, "#,##0.00")
+        txtPreVta.Modified = False
         Calcular_Utilidad()
     End Sub
 
@@ -468,11 +470,11 @@ Partial Public Class frmAnr_AltaInsMp
         Catch ex As Exception
             decPreRev = 0
         End Try
-        If chkDls.Checked = True Then
+        If chkDls.Checked = True And txtPreRev.Modified Then
             decPvd2 = decPreRev
             decPreRev = decPreRev * modTca
         End If
-        If chkIva.Checked = True Then
+        If chkIva.Checked = True And txtPreRev.Modified Then
             Try
                 decPreRev = decPreRev / (1 + (modDecIva / 100))
             Catch ex As Exception
@@ -480,6 +482,7 @@ Partial Public Class frmAnr_AltaInsMp
             End Try
         End If
         txtPreRev.Text = Format(decPreRev, "#,##0.00")
+        txtPreRev.Modified = False
         Calcular_Utilidad2()
     End Sub
 
@@ -569,11 +572,11 @@ Partial Public Class frmAnr_AltaInsMp
         Catch ex As Exception
             decPreEsp = 0
         End Try
-        If chkDls.Checked = True Then
+        If chkDls.Checked = True And txtPreEsp.Modified Then
             decPvd3 = decPreEsp
             decPreEsp = decPreEsp * modTca
         End If
-        If chkIva.Checked = True Then
+        If chkIva.Checked = True And txtPreEsp.Modified Then
             Try
                 decPreEsp = decPreEsp / (1 + (modDecIva / 100))
             Catch ex As Exception
@@ -581,6 +584,7 @@ Partial Public Class frmAnr_AltaInsMp
             End Try
         End If
         txtPreEsp.Text = Format(decPreEsp, "#,##0.00")
+        txtPreEsp.Modified = False
         Calcular_Utilidad3()
     End Sub
 
