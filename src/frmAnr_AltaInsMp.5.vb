@@ -60,7 +60,7 @@ Partial Public Class frmAnr_AltaInsMp
         Try
             txtPreEsp.Text = Format(CDec(txtPco.Text) / CDec(txtPorEsp.Text) * 100, "#,##0.00")
         Catch x
-            txtPorEsp.Text = Format(0, "#,##0.00")
+            txtPreEsp.Text = Format(0, "#,##0.00")
         End Try
         Calcular_Utilidad3()
 
@@ -367,7 +367,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
