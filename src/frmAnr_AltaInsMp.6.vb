@@ -387,9 +387,9 @@ Partial Public Class frmAnr_AltaInsMp
 		Catch ex
 			MessageBox.Show(ex.Message.ToString)
 		Finally
-			cmdIns.Dispose()
+			If cmdIns IsNot Nothing Then cmdIns.Dispose()
 			dapIns.Dispose()
-			darIns.Close()
+			If darIns IsNot Nothing Then darIns.Close()
 			cnnBDOpe.Close()
 			cnnBDOpe.Dispose()
 		End Try
@@ -446,7 +446,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
 			cmdIns.Dispose()
 			dapIns.Dispose()
-			darIns.Close()
+			If darIns IsNot Nothing Then darIns.Close()
 		End Try
 		
 	End Sub
@@ -475,7 +475,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
 			cmdUpc.Dispose()
 			dapUpc.Dispose()
-			darUpc.Close()
+			If darUpc IsNot Nothing Then darUpc.Close()
 		End Try
 		
 	End Sub
@@ -511,7 +511,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
 			cmdUpc.Dispose()
 			dapUpc.Dispose()
-			darUpc.Close()
+			If darUpc IsNot Nothing Then darUpc.Close()
 			cnnBDOpeUpc.Close()
 			cnnBDOpeUpc.Dispose()
 		End Try
@@ -540,7 +540,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
 			cmdCdx.Dispose()
 			dapCdx.Dispose()
-			darCdx.Close()
+			If darCdx IsNot Nothing Then darCdx.Close()
 			cnnBDOpeCdx.Close()
 			cnnBDOpeCdx.Dispose()
 		End Try
@@ -595,7 +595,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
