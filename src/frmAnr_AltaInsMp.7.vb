@@ -30,9 +30,9 @@ Partial Public Class frmAnr_AltaInsMp
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdIva.Dispose()
+            If Not cmdIva Is Nothing Then cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If Not darIva Is Nothing Then darIva.Close()
             cnnBDOpeIva.Close()
             cnnBDOpeIva.Dispose()
 
@@ -77,9 +77,9 @@ Partial Public Class frmAnr_AltaInsMp
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdIesp.Dispose()
+            If Not cmdIesp Is Nothing Then cmdIesp.Dispose()
             dapIesp.Dispose()
-            darIesp.Close()
+            If Not darIesp Is Nothing Then darIesp.Close()
             cnnBDOpeIesp.Close()
             cnnBDOpeIesp.Dispose()
 
@@ -118,7 +118,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If Not darIva Is Nothing Then darIva.Close()
 
         End Try
 
@@ -282,6 +282,7 @@ Partial Public Class frmAnr_AltaInsMp
                 dapIns.UpdateCommand = New SqlClient.SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolError Then Exit Sub
 
                 'Registra el evento en la bitácora del sistema  
                 strTipo = "M"
@@ -352,6 +353,10 @@ Partial Public Class frmAnr_AltaInsMp
                 dapIns.InsertCommand = New SqlClient.SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolError Then
+                    bolExisteIns = False
+                    Exit Sub
+                End If
 
                 cnnBDOpe.ConnectionString = modstrcnnBDOpe
                 cnnBDOpe.Open()
@@ -376,6 +381,7 @@ Partial Public Class frmAnr_AltaInsMp
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             dapIns.Dispose()
         End Try

@@ -98,12 +98,14 @@ Partial Public Class frmAnr_AltaInsMp
     ''' connection.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error)
         Finally
@@ -351,7 +353,7 @@ Partial Public Class frmAnr_AltaInsMp
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
