@@ -215,6 +215,7 @@ Partial Public Class frmAnr_AltaInsMp
                 ' A full fourth segment is the last level. Verifica_Cc reads its name into strDesc
                 ' and clears bolExisteNivInf.
                 Verifica_Cc()
+                lblSub3.Text = Trim(strDesc)
             End If
         End If
     End Sub
@@ -250,6 +251,7 @@ Partial Public Class frmAnr_AltaInsMp
         Try
             Dim OBJfrmSicatCta As New frmAnr_CatCtaDesMay
             OBJfrmSicatCta.ShowDialog() 'Llamada al catálogo de cuentas
+            OBJfrmSicatCta.Dispose()
 
             'Si la forma se cerró con la tecla Esc, salir y enviar al primer renglón
             If modClaveCnt = "" Then
@@ -309,6 +311,7 @@ Partial Public Class frmAnr_AltaInsMp
     ''' counts as a missing account.
     ''' </summary>
     Private Sub Leer_NomCta()
+        strCtaM123 = Nothing
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
@@ -351,9 +354,9 @@ Partial Public Class frmAnr_AltaInsMp
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -486,9 +489,9 @@ Partial Public Class frmAnr_AltaInsMp
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNivInf.Dispose()
+            If cmdNivInf IsNot Nothing Then cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
