@@ -172,7 +172,7 @@ Partial Public Class frmAnr_AltaInsMpCto
                 decFco = CDec(txtFco.Text)
             Catch ex As Exception
                 txtFco.Text = Format(1, "##0.0000")
-                decFco = 0
+                decFco = 1
             End Try
             ' The analysis price is recalculated only when Enter is pressed in the factor box, not
             ' when the cost changes.
@@ -394,12 +394,12 @@ Partial Public Class frmAnr_AltaInsMpCto
     End Sub
     ''' <summary>
     ''' The aCve value of the row is used as the index into ctrlSel, and the checkbox is toggled
-    ''' only when that value does not exceed intMax.
+    ''' only when that value is from 1 to intMax.
     ''' </summary>
     Private Sub grdSel_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles grdSel.DoubleClick
         If grdSel.CurrentRowIndex <> -1 Then
             strSel = davSel.Item(grdSel.CurrentRowIndex)("aCve").ToString.Trim
-            If Val(strSel) <= intMax Then
+            If Val(strSel) >= 1 AndAlso Val(strSel) <= intMax Then
                 If ctrlSel(CInt(strSel)).Checked Then
                     ctrlSel(CInt(strSel)).Checked = False
                 Else
