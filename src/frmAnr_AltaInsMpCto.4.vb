@@ -130,9 +130,9 @@ Partial Public Class frmAnr_AltaInsMpCto
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdIns.Dispose()
+            If cmdIns IsNot Nothing Then cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -497,6 +497,7 @@ Partial Public Class frmAnr_AltaInsMpCto
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIns.Dispose()
+            cnnBDOpe.Close()
         End Try
 
         Inicializar_camposTxt()
