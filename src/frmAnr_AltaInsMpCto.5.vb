@@ -33,13 +33,15 @@ Partial Public Class frmAnr_AltaInsMpCto
         Exhibe_mensaje()
         If Respuesta = vbYes Then
             Try
-                ' Actualiza_datos catches and shows its own errors, so if one delete fails the
-                ' following deletes and the audit entry still run. Each delete opens and closes
-                ' its own connection, so the three are not grouped.
+                ' Actualiza_datos catches and shows its own errors. If deleting the main record
+                ' fails, nothing else runs; if a later delete fails, the following deletes and the
+                ' audit entry still run. Each delete opens and closes its own connection, so the
+                ' three are not grouped.
                 strIns = "DELETE OpeIns WHERE OpeIns_Cve = " & PreparaStr(strClave)
                 dapIns.DeleteCommand = New SqlClient.SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolErrorDatos Then Exit Try
                 strIns = "DELETE OpeIfi WHERE OpeIfi_Ins = " & PreparaStr(strClave)
                 dapIns.DeleteCommand = New SqlClient.SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
@@ -61,8 +63,10 @@ Partial Public Class frmAnr_AltaInsMpCto
             End Try
         End If
     End Sub
+    Private bolErrorDatos As Boolean
     Private Sub Actualiza_datos()
         Try
+            bolErrorDatos = False
             ' The connection is disposed in Finally, so its connection string is set again before
             ' every Open.
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -70,6 +74,7 @@ Partial Public Class frmAnr_AltaInsMpCto
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch excepcionvariable As Exception
+            bolErrorDatos = True
             MessageBox.Show(excepcionvariable.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -225,8 +230,8 @@ Partial Public Class frmAnr_AltaInsMpCto
                 Do While darSel.Read
                     strSel = darSel.GetString(0) 'Aqui trae el consecutivo
                     ' Val turns the key text into the checkbox index, so "0003" enables CheckBox3.
-                    ' Keys above intMax are skipped to keep the index within ctrlSel.
-                    If Val(strSel) <= intMax Then
+                    ' Keys outside 1 to intMax are skipped to keep the index within ctrlSel.
+                    If Val(strSel) >= 1 AndAlso Val(strSel) <= intMax Then
                         ctrlSel(strSel).Enabled = True
                     End If
                 Loop
@@ -234,9 +239,9 @@ Partial Public Class frmAnr_AltaInsMpCto
         Catch excepcionvariable As Exception
             MessageBox.Show(excepcionvariable.Message.ToString)
         Finally
-            cmdSel.Dispose()
+            If Not cmdSel Is Nothing Then cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If Not darSel Is Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
