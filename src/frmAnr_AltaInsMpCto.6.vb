@@ -167,7 +167,7 @@ PasarACampo:
         Try
             Proceso_grabar()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error al grabar", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ' The cursor is restored even when saving fails, because the exception is caught above.
@@ -211,7 +211,8 @@ PasarACampo:
             Try
                 Proceso_borrar()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error al dar de baja", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
 
         End If
