@@ -133,12 +133,13 @@ Public Class frmAnr_AsigLoc
         Try : FileOpen(1, strTxt, OpenMode.Output) : Catch ex As Exception : End Try
         Try : Print(1, strLinea) : Catch ex As Exception : MessageBox.Show(ex.Message.ToString) : End Try
         ' Ends the line so LineInput can read it back.
-        PrintLine(1)
+        Try : PrintLine(1) : Catch ex As Exception : End Try
         FileClose(1)
     End Sub
 
     Private Sub Asignar_ColorLoc()
         For intI = 1 To 9
+            Dim imgAnt As Image = btnLoc(intI).BackgroundImage
             If intI = intBtnLoc Then
                 ' The selected button is red with white text. If an image fails to load, the
                 ' button is left with no background.
@@ -146,6 +147,7 @@ Public Class frmAnr_AsigLoc
             Else
                 Try : btnLoc(intI).BackgroundImage = Image.FromFile(strBlanco) : btnLoc(intI).ForeColor = Color.Black : Catch ex As Exception : btnLoc(intI).BackgroundImage = Nothing : End Try
             End If
+            If imgAnt IsNot Nothing Then imgAnt.Dispose()
         Next
         Leer_Loc()
     End Sub
@@ -179,7 +181,7 @@ Public Class frmAnr_AsigLoc
         Finally
             cmdLoc.Dispose()
             dapLoc.Dispose()
-            darLoc.Close()
+            If darLoc IsNot Nothing Then darLoc.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
