@@ -441,5 +441,24 @@ Module Module1
         claRegSeg.Registra_Seguridad()
 
     End Sub
+
+    ''' <summary>
+    ''' Prepares text for use inside a RowFilter LIKE pattern, so quotes, brackets and wildcard
+    ''' characters are taken literally.
+    ''' </summary>
+    Public Function EscapaLike(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
     
 End Module

@@ -477,7 +477,7 @@ Public Class frmAnr_ConsultarAgrupaciones
     Private Sub Ejecuta_Filtro()
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFilNombre = "(aDes LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+            strFilNombre = "(aDes LIKE '*" & EscapaLike(txtNombre.Text) & "*')"
             strFiltro = strFilNombre
         End If
         davGpo.RowFilter = strFiltro
@@ -551,7 +551,7 @@ Public Class frmAnr_ConsultarAgrupaciones
         Finally
             cmdAlm.Dispose()
             dapAlm.Dispose()
-            darAlm.Close()
+            If darAlm IsNot Nothing Then darAlm.Close()
             cnnBDOpeAlm.Close()
             cnnBDOpeAlm.Dispose()
         End Try
