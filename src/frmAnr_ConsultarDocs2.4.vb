@@ -286,7 +286,7 @@ Partial Public Class frmAnr_ConsultarDocs2
                 Try
                     dr1 = dasCdx.Tables("tblCdx").Rows(intI)
                     Try
-                        strClaveIns = dr1("aIns") : Leer_Costo_PorIva()
+                        decCto = dr1("aCto") : strClaveIns = dr1("aIns") : Leer_Costo_PorIva()
                         ' If reading the cost fails for a row, that row's aCto keeps its previous
                         ' value.
                         dr1("aCto") = decCto
@@ -327,9 +327,10 @@ Partial Public Class frmAnr_ConsultarDocs2
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            ' A failed statement is only reported, not raised, so callers carry on as if it had
-            ' succeeded.
+            ' A failed statement is reported and then raised, so callers stop instead of carrying
+            ' on as if it had succeeded.
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose() : cnnBDOpe.Close() : cnnBDOpe.Dispose()
         End Try
@@ -437,7 +438,6 @@ Partial Public Class frmAnr_ConsultarDocs2
             MessageBox.Show(ex.Message.ToString) : Exit Sub
         Finally
             cmdPorIva.Dispose() : dapPorIva.Dispose() : darPorIva.Close()
-            cnnBDOpePorIva.Close() : cnnBDOpePorIva.Dispose()
         End Try
     End Sub
 
