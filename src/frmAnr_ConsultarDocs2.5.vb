@@ -104,6 +104,8 @@ Partial Public Class frmAnr_ConsultarDocs2
     Private Sub Leer_Ciudad()
         Try
             bolExisteCiu = False
+            lblCiu.Text = ""
+            strEdo = ""
             cnnBDOpeCiu.ConnectionString = modstrcnnBDOpe
             cnnBDOpeCiu.Open()
             strCiudades = "SELECT * FROM OpeCiu" & _
@@ -122,14 +124,13 @@ Partial Public Class frmAnr_ConsultarDocs2
                     Catch ex As Exception
                         lblCiu.Text = ""
                     End Try
-                    lblCiu.Text = ""
                     Try
                         strEdo = darCiudades.GetString(2).Trim
                     Catch ex As Exception
                         strEdo = ""
                     End Try
-                    ' strEdo is not reset before the query. When no city matches, it keeps the
-                    ' value from the previous call, and Leer_Cli appends that value.
+                    ' strEdo is reset before the query. When no city matches, it stays empty,
+                    ' and Leer_Cli appends that empty value.
                     mCliEdo = strEdo
                     bolExisteCiu = True
                 End If
@@ -171,9 +172,13 @@ Partial Public Class frmAnr_ConsultarDocs2
                         cmbTip.Text = ""
                     End Try
 
-                    ' This read has no guard of its own. A null in column 5 jumps to the outer
-                    ' handler and leaves every later field unread.
-                    lblPrv.Text = darDoc.GetString(5)
+                    ' A null in column 5 leaves the name blank, and the later fields are still
+                    ' read.
+                    Try
+                        lblPrv.Text = darDoc.GetString(5)
+                    Catch ex As Exception
+                        lblPrv.Text = ""
+                    End Try
                     Try
                         txtPrv.Text = darDoc.GetString(3).Trim
                         Select Case strTip
@@ -481,7 +486,11 @@ Partial Public Class frmAnr_ConsultarDocs2
                             decSub = 0
                         End Try
                         dr1.Item("aSub") = decSub
-                        dr1.Item("aTot") = decSub + dr1.Item("aIva")
+                        If IsDBNull(dr1.Item("aIva")) Then
+                            dr1.Item("aTot") = decSub
+                        Else
+                            dr1.Item("aTot") = decSub + dr1.Item("aIva")
+                        End If
                     Catch ex As Exception
 
                     End Try
