@@ -353,11 +353,12 @@ Partial Public Class frmAnr_ConsultarDocs2
                 strTipNum = "13"
                 strMsg = "picProgDeProdE.png"
 
-            ' strMsg is not reset here, so an unknown type still shows the previous type's image.
+            ' strMsg is cleared here, so an unknown type shows no image.
             Case Else
 
                 strTitTip = " "
                 strTipNum = " "
+                strMsg = ""
 
         End Select
 
