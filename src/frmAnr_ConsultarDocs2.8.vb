@@ -141,7 +141,7 @@ Partial Public Class frmAnr_ConsultarDocs2
                 mEti = 0
                 Try
                     ' A non-numeric count makes CInt throw, and the Catch below ends the click
-                    ' without printing or showing a message.
+                    ' without printing, after showing the error message.
                     intCan = CInt(lblEti.Text)
                     ' Sheets hold 14 labels, rounded up. For example, 30 labels need 3 sheets.
                     intHoj = CInt(Math.Ceiling(intCan / 14))
@@ -165,6 +165,8 @@ Partial Public Class frmAnr_ConsultarDocs2
 
                     End If
                 Catch ex As Exception
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
             Case 1  ' Impresora regular..............................................
@@ -190,7 +192,8 @@ Partial Public Class frmAnr_ConsultarDocs2
 
                     End If
                 Catch ex As Exception
-
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case Else
 
