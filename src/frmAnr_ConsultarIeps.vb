@@ -208,6 +208,7 @@ Public Class frmAnr_ConsultarIeps
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
