@@ -392,12 +392,12 @@ Public Class frmAnr_ConsultarRendimientos
 
     Private Sub grdCdx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdCdx.Click, grdCdx.CurrentCellChanged
         ' CurrentRowIndex is -1 when the grid has no current row.
-        If grdCdx.CurrentRowIndex = -1 Then Exit Sub
+        If grdCdx.CurrentRowIndex = -1 Or davCdx.Count = 0 Then Exit Sub
         grdCdx.Select(grdCdx.CurrentRowIndex)
     End Sub
 
     Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick
-        If grdCdx.CurrentRowIndex = -1 Then Exit Sub
+        If grdCdx.CurrentRowIndex = -1 Or davCdx.Count = 0 Then Exit Sub
         Asigna_campos()
         ' The selected row's values stay in the strFolX family of fields after the form closes.
         Me.Close()
@@ -431,7 +431,7 @@ Public Class frmAnr_ConsultarRendimientos
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -451,7 +451,7 @@ Public Class frmAnr_ConsultarRendimientos
     Private Sub Ejecuta_Proceso()
         ' In a DataView RowFilter, * is the LIKE wildcard, so this matches the text anywhere in
         ' the description.
-        strFilNombre = "(" & "aDes LIKE '*" & txtNombre.Text & "*'" & ")"
+        strFilNombre = "(" & "aDes LIKE '*" & EscapaLike(txtNombre.Text) & "*'" & ")"
         strFilTip = "(aTip = " & PreparaStr(cmbTip.SelectedIndex.ToString) & ")"
         ' Group and folio use prefix matching, so a partial key still narrows the list.
         strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
@@ -669,7 +669,7 @@ Public Class frmAnr_ConsultarRendimientos
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -798,7 +798,7 @@ Public Class frmAnr_ConsultarRendimientos
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -991,12 +991,13 @@ Public Class frmAnr_ConsultarRendimientos
             strActividad = "Reporte: Gráfica de rendimiento"
             Registra_seguridad()
         Catch exc As Exception
-
+            System.Windows.Forms.MessageBox.Show(exc.Message.ToString)
         End Try
 
     End Sub
 
     Private Sub BorrarToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarToolStripButton1.Click
+        If grdCdx.CurrentRowIndex = -1 Or davCdx.Count = 0 Then Exit Sub
         Asigna_campos()
         ' These codes follow the same order as the cmbTip items.
         Select Case strTipX
