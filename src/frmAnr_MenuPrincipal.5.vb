@@ -373,8 +373,12 @@ Partial Public Class frmAnr_MenuPrincipal
 
         ' Draw the result onto the output Bitmap.
         gr.DrawImage(original_bm, corners)
+        gr.Dispose()
+        original_bm.Dispose()
 
+        Dim old_bm As Image = PicLogo.Image
         PicLogo.Image = bm
+        If old_bm IsNot Nothing AndAlso old_bm IsNot PicLogoF.Image Then old_bm.Dispose()
 
         ' After a full turn the spin stops and the angle restarts at 1. Timer2 re-enables it
         ' later.
@@ -532,17 +536,17 @@ Partial Public Class frmAnr_MenuPrincipal
     End Sub
     Private Sub ModificaPasswordSql()
         Try
-            cnnBDOpe.ConnectionString = strcnnBDOpe
+            cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
 
             strParametros = "EXEC sp_password @old, @new, @loginame"
 
-            cmdParametros = New SqlClient.SqlCommand(strParametros, cnnBDSEG)
+            cmdParametros = New SqlClient.SqlCommand(strParametros, cnnBDOpe)
             ' A Nothing value is sent as DBNull instead of leaving the parameter without a value.
             cmdParametros.Parameters.AddWithValue("@old", If(CObj(modPswSql), DBNull.Value))
             cmdParametros.Parameters.AddWithValue("@new", If(CObj(modPswSqlNew), DBNull.Value))
             cmdParametros.Parameters.AddWithValue("@loginame", If(CObj(modSa), DBNull.Value))
-            dapParametros.UpdateCommand = New SqlClient.SqlCommand(strParametros, cnnBDSEG)
+            dapParametros.UpdateCommand = New SqlClient.SqlCommand(strParametros, cnnBDOpe)
             dapParametros.UpdateCommand.Parameters.AddWithValue("@old", If(CObj(modPswSql), DBNull.Value))
             dapParametros.UpdateCommand.Parameters.AddWithValue("@new", If(CObj(modPswSqlNew), DBNull.Value))
             dapParametros.UpdateCommand.Parameters.AddWithValue("@loginame", If(CObj(modSa), DBNull.Value))
@@ -550,6 +554,7 @@ Partial Public Class frmAnr_MenuPrincipal
             cmdParametros.ExecuteNonQuery()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapParametros.Dispose()
             cmdParametros.Dispose()
