@@ -4,6 +4,7 @@ Partial Public Class frmAnr_PorPeso
     Inherits System.Windows.Forms.Form
 
 #Region "Declaraciones"
+    Private bolExisteCtoIns As Boolean
 
 #End Region
 
@@ -27,7 +28,7 @@ Partial Public Class frmAnr_PorPeso
         ' The Count is converted to text here and back to an integer on assignment.
         intReg = davCdxR.Count.ToString
 
-        If intI > 0 Then
+        If intReg > 0 Then
             For intI = 1 To intReg
                 strClaveIns = davCdxR(intI - 1).Item("aIns")
             Next
@@ -45,7 +46,7 @@ Partial Public Class frmAnr_PorPeso
                     Try
                         strClaveIns = dr1("aIns")
                         Leer_Costo_PorIva()
-                        dr1("aCto") = decCto
+                        If bolExisteCtoIns Then dr1("aCto") = decCto
                     Catch ex As Exception
 
                     End Try
@@ -248,7 +249,7 @@ Partial Public Class frmAnr_PorPeso
 
         strAlm = "SELECT * FROM OpeAlm WHERE OpeAlm_Clave = " & PreparaStr(txtAld.Text)
         Leer_Almacen()
-        lblAld.Text = strAlmacen
+        lblAld.Text = If(bolExisteAlm, strAlmacen, "")
         txtTipIns.Focus()
 
     End Sub
@@ -475,14 +476,14 @@ Partial Public Class frmAnr_PorPeso
                     txtCan.Text = ""
                     lblUni.Text = ""
                     lblExi2.Text = ""
-                    txtUniX.Text = ""
+                    txtUni.Text = ""
                 End If
             Else
                 lblIns.Text = ""
                 txtCan.Text = ""
                 lblUni.Text = ""
                 lblExi2.Text = ""
-                txtUniX.Text = ""
+                txtUni.Text = ""
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
@@ -581,6 +582,7 @@ Partial Public Class frmAnr_PorPeso
     Private Sub Leer_Costo_PorIva()
 
         Try
+            bolExisteCtoIns = False
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             strIns = "SELECT * FROM OpeIns WHERE OpeIns_Cve = @Cve"
@@ -591,6 +593,7 @@ Partial Public Class frmAnr_PorPeso
             darIns = cmdIns.ExecuteReader
             If darIns.HasRows Then
                 If darIns.Read Then
+                    bolExisteCtoIns = True
                     Try
                         decCto = darIns.GetDecimal(4)
                     Catch ex As Exception
@@ -655,9 +658,9 @@ Partial Public Class frmAnr_PorPeso
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdAlm.Dispose()
+            If cmdAlm IsNot Nothing Then cmdAlm.Dispose()
             dapAlm.Dispose()
-            darAlm.Close()
+            If darAlm IsNot Nothing Then darAlm.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
