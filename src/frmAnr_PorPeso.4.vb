@@ -414,9 +414,9 @@ Partial Public Class frmAnr_PorPeso
         Catch expMsg As Exception
             MessageBox.Show(expMsg.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdCnt.Dispose()
+            If cmdCnt IsNot Nothing Then cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -440,6 +440,7 @@ Partial Public Class frmAnr_PorPeso
 
         Catch expMsg As Exception
             MessageBox.Show(expMsg.Message.ToString())
+            Exit Sub
         Finally
             dapCdxIns.Dispose()
             dasCdxIns.Dispose()
