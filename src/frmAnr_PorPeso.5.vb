@@ -48,7 +48,7 @@ Partial Public Class frmAnr_PorPeso
         Try
             dr2 = dasIni.Tables("tblIni").Rows(0)
         Catch Ex As Exception
-
+            dr2 = Nothing
         End Try
         ' Only 1 to 12 select a month column. Any other value, including non-numeric text that Val
         ' turns into 0, leaves decInvFisMes unchanged.
@@ -358,7 +358,7 @@ Partial Public Class frmAnr_PorPeso
             For intI = 0 To davCdx.Count - 1 Step 1
                 Try
                     dr1 = dasCdx.Tables("tblCdx").Rows(intI)
-                    ' Failures for a single product are swallowed here so that the remaining
+                    ' Failures for a single product are reported here so that the remaining
                     ' products still get their cost updated.
                     Try
                         strClaveIns = dr1("aIns")
@@ -366,6 +366,7 @@ Partial Public Class frmAnr_PorPeso
                         Leer_Insumo()
                         Actualiza_Costo()
                     Catch ex1 As Exception
+                        MessageBox.Show(ex1.Message.ToString())
                     End Try
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString())
