@@ -128,6 +128,10 @@ Partial Public Class frmAnr_PorPeso
             bolErrorPol = False
             Selecciona_strIncFolioCnt()
             Genera_folioCnt()
+            If bolErrorPol = True Then
+                strClavePol = ""
+                Exit Sub
+            End If
             ' Pads the folio to 6 digits, e.g. 42 becomes "000042". A folio of more than 6 digits
             ' makes StrDup raise, which lands in the Catch and sets bolErrorPol.
             strFolioCnt = StrDup(6 - Len(intFolioCnt.ToString.Trim), "0") & intFolioCnt.ToString.Trim
@@ -149,6 +153,8 @@ Partial Public Class frmAnr_PorPeso
             ' insert.
             If bolErrorPol = False Then
                 Grabar_CdxCnt()
+                ' Without its lines the entry is not tied to the documents.
+                If bolErrorPol = True Then strClavePol = ""
             End If
         Catch exc As Exception
             bolErrorPol = True
@@ -169,6 +175,7 @@ Partial Public Class frmAnr_PorPeso
             cmdFolio = New SqlClient.SqlCommand(strIncFolioCnt, cnnBDCntfolio)
             intFolioCnt = cmdFolio.ExecuteScalar
         Catch exc As Exception
+            bolErrorPol = True
             MessageBox.Show(exc.Message.ToString)
         Finally
             cmdFolio.Dispose()
@@ -260,6 +267,7 @@ Partial Public Class frmAnr_PorPeso
             dapCdx2.Update(dasCdx2, "tblCdx2")
 
         Catch exc As Exception
+            bolErrorPol = True
             MessageBox.Show(exc.Message.ToString)
         Finally
             dapCdx2.Dispose()
