@@ -310,8 +310,12 @@ Partial Public Class frmAnr_PorPorcion
     Private Sub mnuRec100_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuRec100.Click
 
         txtRec.Text = txtCanX.Text
-        ' txtCanX must hold a number, because CDec throws on empty or non-numeric text.
-        txtRec.Text = CStr(Format(CDec(txtRec.Text), "##0.0000"))
+        ' Empty or non-numeric text in txtCanX is shown as zero.
+        Try
+            txtRec.Text = CStr(Format(CDec(txtRec.Text), "##0.0000"))
+        Catch ex As Exception
+            txtRec.Text = CStr(Format(0D, "##0.0000"))
+        End Try
         txtRec.SelectAll()
         txtRec.Focus()
 
@@ -427,6 +431,7 @@ Partial Public Class frmAnr_PorPorcion
                 ' are recalculated.
                 cnnBDOpeIns.ConnectionString = modstrcnnBDOpe
                 cnnBDOpeIns.Open()
+                Try
 
                 For intJ = 0 To davCdx3.Count - 1
                     dr4 = dasCdx3.Tables("tblCdx3").Rows(intJ)
@@ -486,8 +491,10 @@ Partial Public Class frmAnr_PorPorcion
                 Calcula_total()
                 Calcula_TotalExt()
 
+                Finally
                 cnnBDOpeIns.Close()
                 cnnBDOpeIns.Dispose()
+                End Try
 
                 Inicializar_Insumo()
                 btnBorrar.Visible = False
@@ -589,9 +596,9 @@ Partial Public Class frmAnr_PorPorcion
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdIfi.Dispose()
+            If cmdIfi IsNot Nothing Then cmdIfi.Dispose()
             dapIfi.Dispose()
-            darIfi.Close()
+            If darIfi IsNot Nothing Then darIfi.Close()
             cnnBDOpeIfi.Close()
             cnnBDOpeIfi.Dispose()
         End Try
@@ -682,13 +689,13 @@ Partial Public Class frmAnr_PorPorcion
             ' Unit cost is the base cost scaled by this row's weight share. For example, with
             ' lblUniY 120, weight 2.5 and quantity 10, the unit cost is 120 * 2.5 / 10 = 30. An
             ' empty or non-numeric field, or a zero quantity, makes the result 0.
-            decUni = CDec(lblUniY.Text) * CDec(txtPes.Text) / CDec(txtCan.Text)
+            decUni = CDec(lblUniY.Text) * CDec(txtPes.Text) / decCan
         Catch ex As Exception
             decUni = 0
         End Try
 
-        ' Quantity times unit cost, so the extension equals lblUniY times the weight when txtCan
-        ' matches decCan. In the example, 10 * 30 = 300 = 120 * 2.5.
+        ' Quantity times unit cost, so the extension equals lblUniY times the weight.
+        ' In the example, 10 * 30 = 300 = 120 * 2.5.
         decExt = decCan * decUni
 
         ' Values are rounded to four decimals only after the extension has been computed from the
@@ -782,7 +789,11 @@ Partial Public Class frmAnr_PorPorcion
 
         ' Same share rule as Proceso_Registrar, but not rounded here. With lblUniY 120, weight 2.5
         ' and quantity 10, this gives 0.25 per unit, 30 unit cost and 300 extension.
-        decUni = CDec(lblUniY.Text) * decPesUni
+        Try
+            decUni = CDec(lblUniY.Text) * decPesUni
+        Catch ex As Exception
+            decUni = 0
+        End Try
 
         decExt = decCan * decUni
 
