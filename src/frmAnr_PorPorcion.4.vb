@@ -116,7 +116,7 @@ Partial Public Class frmAnr_PorPorcion
     End Sub
     Private Sub Calcula_totalR()
         intReg = davCdxR.Count.ToString
-        If intI > 0 Then
+        If intReg > 0 Then
             ' The loop is 1-based over Count rows, hence the index intI - 1. Afterwards
             ' strClaveIns holds the key of the last row.
             For intI = 1 To intReg
@@ -548,6 +548,7 @@ Partial Public Class frmAnr_PorPorcion
     End Sub
     Private Sub Leer_Costo_PorIva()
         Try
+            decCto = 0
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             strIns = "SELECT * FROM OpeIns WHERE OpeIns_Cve = @Cve"
@@ -559,8 +560,8 @@ Partial Public Class frmAnr_PorPorcion
             If darIns.HasRows Then
                 If darIns.Read Then
                     Try
-                        ' If no item row is found, decCto and decPorIva are not reset and keep the
-                        ' values from the previous call.
+                        ' If no item row is found, decCto stays 0 and decPorIva is not reset and
+                        ' keeps the value from the previous call.
                         decCto = darIns.GetDecimal(4)
                     Catch ex As Exception
                         decCto = 0
