@@ -40,9 +40,9 @@ Partial Public Class frmAnr_PorPorcion
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString())
         Finally
-            cmdAlm.Dispose()
+            If cmdAlm IsNot Nothing Then cmdAlm.Dispose()
             dapAlm.Dispose()
-            darAlm.Close()
+            If darAlm IsNot Nothing Then darAlm.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
