@@ -115,6 +115,7 @@ Partial Public Class frmAnr_PorPorcion
         Try
             dr2 = dasIni.Tables("tblIni").Rows(0)
         Catch ex As Exception
+            dr2 = Nothing
         End Try
 
         Select Case Val(modMesOpe)
@@ -249,7 +250,8 @@ Partial Public Class frmAnr_PorPorcion
         End If
 
         If modClaveGpo = "999" Then strFilAlm = "(aAlo = " + PreparaStr(txtAlm.Text) + ")"
-        If txtAld.Text <> "" Then
+        If ((modBan = 2 OrElse modClaveGpo = "999") AndAlso txtAlm.Text <> "") OrElse _
+           (modBan <> 2 AndAlso modClaveGpo <> "999" AndAlso txtAld.Text <> "") Then
             If strFiltro = "" Then
                 strFiltro = strFilAlm
             Else
@@ -393,8 +395,9 @@ Partial Public Class frmAnr_PorPorcion
                         decUni = dr1("aUni") 'Costo Unitario
 
                         Leer_Insumo()
-                        Actualiza_Costo()
+                        If bolExisteIns Then Actualiza_Costo()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString)
                     End Try
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
@@ -434,6 +437,7 @@ Partial Public Class frmAnr_PorPorcion
                     End Try
                     If decFco = 0 Then decFco = 1
                     decPan = decUni / decFco
+                    bolExisteIns = True
                 End If
             End If
 
