@@ -187,6 +187,10 @@ Partial Public Class frmAnr_PorPorcion
             Selecciona_strIncFolioCnt()
             'obtener folio de la poliza
             Genera_folioCnt()
+            If bolErrorPol = True Then
+                strClavePol = ""
+                Exit Sub
+            End If
             strFolioCnt = StrDup(6 - Len(intFolioCnt.ToString.Trim), "0") & intFolioCnt.ToString.Trim
             strFechaG = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
             'Mes de operacion
@@ -209,6 +213,8 @@ Partial Public Class frmAnr_PorPorcion
             Actualiza_DatosCnt()
             If bolErrorPol = False Then
                 Grabar_CdxCnt()
+                ' Without its lines the entry is not tied to the documents.
+                If bolErrorPol = True Then strClavePol = ""
             End If
         Catch ex As Exception
             bolErrorPol = True
@@ -226,6 +232,7 @@ Partial Public Class frmAnr_PorPorcion
 
 
         Catch ex As Exception
+            bolErrorPol = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdFolio.Dispose()
@@ -298,6 +305,7 @@ Partial Public Class frmAnr_PorPorcion
             dapCdx2.InsertCommand = cmdCdx
             dapCdx2.Update(dasCdx2, "tblCdx2")
         Catch ex As Exception
+            bolErrorPol = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             dapCdx2.Dispose()
@@ -325,7 +333,7 @@ Partial Public Class frmAnr_PorPorcion
                 End If
             End If
         Catch ex As Exception
-            strDescPol = ""
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdTipPol.Dispose()
             dapTipPol.Dispose()
@@ -354,7 +362,7 @@ Partial Public Class frmAnr_PorPorcion
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapOc.Dispose()
+            dapCnt5.Dispose()
         End Try
     End Sub
     Private Sub Asignar_StrCon()
