@@ -15,6 +15,7 @@ Partial Public Class frmAnr_PorPorcion
         mSoloRen = 1
         ' Set the shared values first; ShowDialog blocks until the dialog closes.
         Forma.ShowDialog()
+        Forma.Dispose()
 
         ' Back to insert mode only once the dialog has closed.
         modStaRep = 0 ' Inserta dll
