@@ -490,6 +490,7 @@ Partial Class frmAnr_PrepRen
         Me.Cant.Format = "##0.0000"
         Me.Cant.FormatInfo = Nothing
         Me.Cant.HeaderText = "Cantidad  ."
+        Me.Cant.MappingName = "aCan"
         Me.Cant.NullText = ""
         Me.Cant.ReadOnly = True
         Me.Cant.Width = 105
