@@ -180,12 +180,14 @@ Public Class frmAnr_PrepRen
         Exhibe_Cdx()
     End Sub
     Private Sub btnDia1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDia1.Click
+        Inicializar()
         intBtnDia = 1
         intBtnSel = 1
         Asignar_ColorDia()
         Exhibe_Cdx()
     End Sub
     Private Sub btnDia2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDia2.Click
+        Inicializar()
         intBtnDia = 2
         intBtnSel = 2
         Asignar_ColorDia()
@@ -250,8 +252,9 @@ Public Class frmAnr_PrepRen
             Try
                 strDesGpo = grdCdx.Rows(grdCdx.CurrentCell.RowIndex).Cells("Des").Value
             Catch ex As Exception
-                strDes = ""
+                strDesGpo = ""
             End Try
+            mDes = strDesGpo
             Try
                 ' A missing or non-numeric quantity falls back to 0, which makes every weight
                 ' shown by Calcular_Peso 0.
@@ -281,6 +284,7 @@ Public Class frmAnr_PrepRen
         End If
     End Sub
     Private Sub Actualizar_Color()
+        Dim strStaAnt As String = strSta
 
         ' Toggles between 0 and 1; any other value is written back unchanged. 1 marks the batch as
         ' in process and paints the row yellow.
@@ -292,8 +296,7 @@ Public Class frmAnr_PrepRen
         End Select
 
         Try
-            ' The grid cell changes before the database, so the row shows the new status even if
-            ' the UPDATE fails.
+            ' The grid cell changes before the database and is set back when the UPDATE fails.
             grdCdx.Rows(grdCdx.CurrentCell.RowIndex).Cells("Sta").Value = strSta
         Catch ex As Exception
             strSta = ""
@@ -308,6 +311,11 @@ Public Class frmAnr_PrepRen
 
             strDatos = strOpe
             Actualiza_datos()
+            If bolError Then
+                strSta = strStaAnt
+                grdCdx.Rows(grdCdx.CurrentCell.RowIndex).Cells("Sta").Value = strSta
+                Exit Sub
+            End If
 
             ' Logs the change with type M, recording folio, new status, location, shift and day.
             strTipo = "M"
@@ -330,11 +338,13 @@ Public Class frmAnr_PrepRen
         Try
             ' Dispose on a SqlConnection clears its connection string, so it is assigned again
             ' before every Open on this reused field.
+            bolError = False
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -433,7 +443,7 @@ Public Class frmAnr_PrepRen
         Finally
             cmdLoc.Dispose()
             dapLoc.Dispose()
-            darLoc.Close()
+            If darLoc IsNot Nothing Then darLoc.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -501,6 +511,7 @@ Public Class frmAnr_PrepRen
             ImprimirToolStripButton.Enabled = False
         End If
 
+        Asignar_colorAmarillo()
         Exhibir_cdx2()
 
     End Sub
@@ -605,6 +616,7 @@ Public Class frmAnr_PrepRen
     Private Sub Asignar_ColorDia()
         'Determinar cual es el botón rojo
         For intI = 1 To 7
+            Liberar_Imagen(btnDia(intI))
             If intI = intBtnDia Then
                 Try
                     btnDia(intI).BackgroundImage = Image.FromFile(strRojo)
@@ -629,6 +641,7 @@ Public Class frmAnr_PrepRen
     Private Sub Asignar_ColorTur()
         'Determinar cual es el botón rojo
         For intI = 1 To 3
+            Liberar_Imagen(btnTur(intI))
             If intI = intBtnTur Then
                 Try
                     btnTur(intI).BackgroundImage = Image.FromFile(strRojo)
@@ -649,6 +662,13 @@ Public Class frmAnr_PrepRen
 
             End If
         Next intI
+    End Sub
+    Private Sub Liberar_Imagen(ByVal btn As Button)
+        If btn.BackgroundImage IsNot Nothing Then
+            Dim imgAnt As Image = btn.BackgroundImage
+            btn.BackgroundImage = Nothing
+            imgAnt.Dispose()
+        End If
     End Sub
     Private Sub Cargar_Botones()
         btnDia(1) = btnDia1
@@ -770,6 +790,7 @@ Public Class frmAnr_PrepRen
                 End If
 
             Catch ex As Exception
+                davCdx4 = New DataView
             Finally
 
                 dapCdx4.Dispose()
@@ -1010,9 +1031,9 @@ Public Class frmAnr_PrepRen
                     strCveIns = ""
                 End Try
                 Try
-                    decCan = davCdx2(intI).Item("aCan")
+                    decCanX = davCdx2(intI).Item("aCan")
                 Catch ex As Exception
-                    decCan = 0
+                    decCanX = 0
                 End Try
                 Try
                     decPes = davCdx2(intI).Item("aPes")
@@ -1034,7 +1055,7 @@ Public Class frmAnr_PrepRen
                     strOpe = "INSERT INTO OpeStk2 VALUES (" & PreparaStr(mFol) & "," & _
                                                                 PreparaStr(mGpo) & "," & _
                                                                 PreparaStr(strCveIns) & "," & _
-                                                                PreparaStr(decCan) & "," & _
+                                                                PreparaStr(decCanX) & "," & _
                                                                 PreparaStr(decPes) & ")"
 
                     dapOpe.InsertCommand = New SqlCommand(strOpe, cnnBDOpe)
@@ -1250,7 +1271,7 @@ FinIntBtnDia:
         Calcular_Peso()
         Asignar_colorAmarillo()
     End Sub
-    Private Sub ToolStripComboBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.Click
+    Private Sub ToolStripComboBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         Select Case ToolStripComboBox1.SelectedIndex
             Case 0
                 ImprimirToolStripButton.ToolTipText = "Imprimir listado de folios"
