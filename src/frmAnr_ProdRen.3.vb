@@ -374,6 +374,10 @@ Partial Public Class frmAnr_ProdRen
             bolErrorPol = False
             Selecciona_strIncFolioCnt() 'Selecciona campo de folio siguiente por tipo de póliza en archivo de tipos de pólizas
             Genera_folioCnt()
+            If bolErrorPol = True Then
+                strClavePol = ""
+                Exit Sub
+            End If
             ' The accounting folio is padded to 6 digits. For example, 123 becomes 000123.
             strFolioCnt = StrDup(6 - Len(intFolioCnt.ToString.Trim), "0") & intFolioCnt.ToString.Trim
             strFechaG = Format(Today.Date, "yyyyMMdd").ToString
@@ -410,9 +414,15 @@ Partial Public Class frmAnr_ProdRen
             cnnBDCntFolio.ConnectionString = modstrcnnBDCnt
             cnnBDCntFolio.Open()
             cmdFolio = New SqlClient.SqlCommand(strIncFolioCnt, cnnBDCntFolio)
-            ' If the query fails, a message is shown and intFolioCnt keeps its previous value.
-            intFolioCnt = cmdFolio.ExecuteScalar
+            ' If the query fails or returns no value, bolErrorPol is set and no voucher is built.
+            Dim objFolCnt As Object = cmdFolio.ExecuteScalar
+            If objFolCnt Is Nothing OrElse IsDBNull(objFolCnt) Then
+                bolErrorPol = True
+            Else
+                intFolioCnt = objFolCnt
+            End If
         Catch ex As Exception
+            bolErrorPol = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdFolio.Dispose()
@@ -434,6 +444,7 @@ Partial Public Class frmAnr_ProdRen
                 davCdx2 = dasCdx2.Tables("tblCdx2").DefaultView
             End If
         Catch ex As Exception
+            davCdx2 = New DataView(New DataTable)
             MessageBox.Show(ex.Message.ToString)
         Finally
             dapCdx2.Dispose()
