@@ -32,9 +32,9 @@ Partial Public Class frmAnr_ProdRen
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString())
         Finally
-            cmdIns.Dispose()
+            If cmdIns IsNot Nothing Then cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -192,6 +192,7 @@ Partial Public Class frmAnr_ProdRen
         ' Turn buttons 1 to 3 must already be filled by Cargar_Botones.
         intI = 1
         Do
+            Dim imgAnt As Image = btnTur(intI).BackgroundImage
             If intI = intBtnTur Then
                 Try
                     ' If the image cannot be loaded, only the background is cleared. The text
@@ -209,6 +210,7 @@ Partial Public Class frmAnr_ProdRen
                     btnTur(intI).BackgroundImage = Nothing
                 End Try
             End If
+            If imgAnt IsNot Nothing AndAlso imgAnt IsNot btnTur(intI).BackgroundImage Then imgAnt.Dispose()
             intI = intI + 1
         Loop While intI <= 3
     End Sub
