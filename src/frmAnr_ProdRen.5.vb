@@ -154,6 +154,7 @@ Partial Public Class frmAnr_ProdRen
             dapCompras.InsertCommand = New SqlCommand(strCompras, cnnBDOpe)
             Actualiza_datos()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 #End Region
