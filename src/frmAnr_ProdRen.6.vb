@@ -67,15 +67,15 @@ Partial Public Class frmAnr_ProdRen
         Else
             Try
                 With Me
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aCta") = strCta.Trim
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aNom") = strNom.Trim
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aDes") = strCon.Trim
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aDeb") = decDeb
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aHab") = decHab
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aRef") = strRef.Trim
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aUuidCdx") = ""
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aRfcCdx") = ""
-                    davCdx2.Item(grdCdx.CurrentRowIndex).Item("aTcCdx") = 1
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aCta") = strCta.Trim
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aNom") = strNom.Trim
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aDes") = strCon.Trim
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aDeb") = decDeb
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aHab") = decHab
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aRef") = strRef.Trim
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aUuidCdx") = ""
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aRfcCdx") = ""
+                    davCdx2.Item(grdCdx2.CurrentRowIndex).Item("aTcCdx") = 1
                 End With
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
@@ -112,9 +112,9 @@ Partial Public Class frmAnr_ProdRen
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdFol.Dispose()
+            If cmdFol IsNot Nothing Then cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDOpeFol.Close()
             cnnBDOpeFol.Dispose()
         End Try
