@@ -310,9 +310,11 @@ Public Class frmAnr_ProgRen
                 txtCan.Focus()
             Else
                 Me.ErrorProv.SetError(Me.txtCan, "")
-                ' Saves, reloads the grid and clears the entry row. bolNvoCdx is then set back to
-                ' True, so the next entry is an insert even if this one was an edit.
+                ' Saves, then reloads the grid and clears the entry row unless the save failed.
+                ' bolNvoCdx is then set back to True, so the next entry is an insert even if this
+                ' one was an edit.
                 Proceso_registrar()
+                If bolError Then Exit Sub
                 Exhibe_Cdx()
                 Inicializar_Registro()
                 btnBorrar.Visible = False
@@ -339,6 +341,7 @@ Public Class frmAnr_ProgRen
             strDatos = "DELETE OpeProgRen WHERE OpeProgRen_Fol = " & PreparaStr(strFol)
             dapDatos.DeleteCommand = New SqlCommand(strDatos, cnnBDOpe)
             Actualiza_datos()
+            If bolError Then Exit Sub
             Exhibe_Cdx()
             Inicializar_Registro()
             btnBorrar.Visible = False
@@ -357,6 +360,8 @@ Public Class frmAnr_ProgRen
             ' Setting txtGpo, then txtAlo, then txtAld fires each TextChanged lookup in turn. This
             ' walks the entry chain until only the quantity box is enabled. If this order changes,
             ' a box is left disabled.
+            txtAlo.Text = ""
+            txtAld.Text = ""
             txtGpo.Text = davCdx(Me.grdCdx.CurrentRowIndex()).Item("aGpo")
             lblGpo.Text = davCdx(Me.grdCdx.CurrentRowIndex()).Item("aDes").Trim
             txtCan.Text = Format(CDec(davCdx(Me.grdCdx.CurrentRowIndex()).Item("aCan")), "##0.00").ToString
@@ -399,6 +404,7 @@ Public Class frmAnr_ProgRen
                     dapOpe.UpdateCommand = New SqlCommand(strOpe, cnnBDOpe)
                     strDatos = strOpe
                     Actualiza_datos()
+                    If bolError Then Exit Try
                     'Registra actividad en seguridad
                     strTipo = "M"
                     strActividad = "Modificación: Programación de rendimiento  Folio " & strFol & "  " & Today.Date.ToShortDateString & _
@@ -413,6 +419,7 @@ Public Class frmAnr_ProgRen
                 End Try
             Case True
                 Genera_folioOpe()
+                If bolError Then Exit Sub
                 ' Pads the folio to the 8 characters of OpeProgRen_Fol: folio 42 becomes
                 ' "00000042".
                 strFol = StrDup(8 - Len(intFol.ToString), "0") & intFol.ToString
@@ -429,6 +436,7 @@ Public Class frmAnr_ProgRen
                     dapOpe.InsertCommand = New SqlCommand(strOpe, cnnBDOpe)
                     strDatos = strOpe
                     Actualiza_datos()
+                    If bolError Then Exit Try
                     'Registra actividad en seguridad
                     strTipo = "A"
                     strActividad = "Alta: Programación de rendimiento  Folio " & strFol & "  " & Today.Date.ToShortDateString & _
@@ -449,12 +457,14 @@ Public Class frmAnr_ProgRen
     ''' </summary>
     Private Sub Genera_folioOpe()
         Try
+            bolError = True
             ' ConnectionString is set again before every Open, because each routine disposes the
             ' shared connection in its Finally.
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdOpe = New SqlCommand(strIncFolio, cnnBDOpe)
             intFol = cmdOpe.ExecuteScalar
+            bolError = False
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
@@ -501,7 +511,7 @@ Public Class frmAnr_ProgRen
     End Sub
     ''' <summary>
     ''' Runs strDatos as a non-query on a new connection. Errors are shown to the user and not
-    ''' raised, so callers go on and write the audit entry even if the statement failed.
+    ''' raised; bolError tells callers whether the statement failed.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -509,7 +519,9 @@ Public Class frmAnr_ProgRen
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
+            bolError = False
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -586,6 +598,7 @@ Public Class frmAnr_ProgRen
                     If strNumIns = "" Then
                         strNumIns = ""
                         strNomIns = ""
+                        strUniIns = ""
                     Else
                         ' Leer_Ins uses its own connection, cnnBDOpeIns, because darGpo is still
                         ' open on cnnBDOpe. A connection without multiple active result sets
@@ -675,7 +688,7 @@ Public Class frmAnr_ProgRen
         Finally
             cmdLoc.Dispose()
             dapLoc.Dispose()
-            darLoc.Close()
+            If darLoc IsNot Nothing Then darLoc.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -747,6 +760,7 @@ Public Class frmAnr_ProgRen
             End If
 
         Catch ex As Exception
+            datCdx.Clear()
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -950,6 +964,7 @@ Public Class frmAnr_ProgRen
     Private Sub Asignar_ColorLoc()
         intI = 1
         Do While intI <= 9
+            If btnLoc(intI).BackgroundImage IsNot Nothing Then btnLoc(intI).BackgroundImage.Dispose()
             If intI = intBtnLoc Then
                 Try
                     btnLoc(intI).BackgroundImage = System.Drawing.Image.FromFile(strRojo)
@@ -972,6 +987,7 @@ Public Class frmAnr_ProgRen
     Private Sub Asignar_ColorDia()
         intI = 1
         Do While intI <= 7
+            If btnDia(intI).BackgroundImage IsNot Nothing Then btnDia(intI).BackgroundImage.Dispose()
             If intI = intBtnDia Then
                 Try
                     btnDia(intI).BackgroundImage = System.Drawing.Image.FromFile(strRojo)
@@ -993,6 +1009,7 @@ Public Class frmAnr_ProgRen
     Private Sub Asignar_ColorTur()
         intI = 1
         Do While intI <= 3
+            If btnTur(intI).BackgroundImage IsNot Nothing Then btnTur(intI).BackgroundImage.Dispose()
             If intI = intBtnTur Then
                 Try
                     btnTur(intI).BackgroundImage = System.Drawing.Image.FromFile(strRojo)
