@@ -460,7 +460,9 @@ Partial Public Class frmAnr_StockInv
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then
+                darGpo.Close()
+            End If
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -1162,7 +1164,9 @@ Partial Public Class frmAnr_StockInv
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If Not darIns Is Nothing Then
+                darIns.Close()
+            End If
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -1356,10 +1360,12 @@ Partial Public Class frmAnr_StockInv
             txtTipIns.Focus()
         End If
         Cursor.Current = Cursors.Default
-        ' These two lines run after either branch, so fraOrd ends visible even when a group was
-        ' loaded.
-        fraOrd.Visible = True
-        txtGpo.Focus()
+        ' These two lines run only when no group was chosen, so fraOrd stays hidden when a group
+        ' was loaded.
+        If modClaveGpo = "" Then
+            fraOrd.Visible = True
+            txtGpo.Focus()
+        End If
     End Sub
 
     Private Sub ParametrosToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParametrosToolStripButton1.Click
