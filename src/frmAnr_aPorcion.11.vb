@@ -233,10 +233,11 @@ Partial Public Class frmAnr_aPorcion
         cnnBDOpeCdx3.Dispose()
     End Sub
     ''' <summary>
-    ''' If OpeStk has no row for this group and item, decCan is not reset, so the caller writes
-    ''' whatever value decCan already held.
+    ''' If OpeStk has no row for this group and item, decCan is reset to 0, so the caller writes
+    ''' 0 for that item.
     ''' </summary>
     Private Sub Leer_decCan()
+        decCan = 0
         Try
             strCdx3 = "SELECT * FROM OpeStk WHERE OpeStk_Gpo = @Gpo AND OpeStk_Ins  = @Ins"
             cmdCdx3 = New SqlClient.SqlCommand(strCdx3, cnnBDOpeCdx3)
@@ -276,7 +277,9 @@ Partial Public Class frmAnr_aPorcion
             Try
                 decUni = CDec(txtUniX.Text)
             Catch ex As Exception
-                decUni = 0
+                cnnBDOpe.Close()
+                cnnBDOpe.Dispose()
+                Exit Sub
             End Try
             Leer_Insumo()
             Actualiza_Costo()
@@ -323,9 +326,9 @@ Partial Public Class frmAnr_aPorcion
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdIns2.Dispose()
-            dapIns2.Dispose()
-            darIns2.Close()
+            If cmdIns2 IsNot Nothing Then cmdIns2.Dispose()
+            If dapIns2 IsNot Nothing Then dapIns2.Dispose()
+            If darIns2 IsNot Nothing Then darIns2.Close()
             cnnBDOpeIns2.Close()
             cnnBDOpeIns2.Dispose()
         End Try
