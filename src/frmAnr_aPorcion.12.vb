@@ -13,6 +13,10 @@ Partial Public Class frmAnr_aPorcion
             ' outside 1 to 12 leaves strIncFolioCnt unchanged.
             Selecciona_strIncFolioCnt()
             Genera_folioCnt()
+            If bolErrorPol = True Then
+                strClavePol = ""
+                Exit Sub
+            End If
             ' Pads the folio to six digits, e.g. 42 becomes "000042". This assumes the folio never
             ' has more than six digits.
             strFolioCnt = StrDup(6 - Len(intFolioCnt.ToString.Trim), "0") & intFolioCnt.ToString.Trim
@@ -55,6 +59,8 @@ Partial Public Class frmAnr_aPorcion
             ' without a CntPol row.
             If bolErrorPol = False Then
                 Grabar_CdxCnt()
+                ' Without its lines the entry is not tied to the documents.
+                If bolErrorPol = True Then strClavePol = ""
             End If
         Catch ex As Exception
             bolErrorPol = True
@@ -72,8 +78,13 @@ Partial Public Class frmAnr_aPorcion
             cmdFolio = New SqlCommand(strIncFolioCnt, cnnBDCntfolio)
             ' The first column of the first row the procedure returns becomes this poliza's folio
             ' number.
-            intFolioCnt = CType(cmdFolio.ExecuteScalar, Integer)
+            Dim objFolio As Object = cmdFolio.ExecuteScalar
+            If objFolio Is Nothing Then
+                bolErrorPol = True
+            End If
+            intFolioCnt = CType(objFolio, Integer)
         Catch ex As Exception
+            bolErrorPol = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdFolio.Dispose()
@@ -165,6 +176,7 @@ Partial Public Class frmAnr_aPorcion
             ' command.
             dapCdx2.Update(dasCdx2, "tblCdx2")
         Catch ex As Exception
+            bolErrorPol = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             dapCdx2.Dispose()
