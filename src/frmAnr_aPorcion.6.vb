@@ -15,7 +15,7 @@ Partial Public Class frmAnr_aPorcion
             End Try
             ' Empty or unparsable text is turned into 0 above, so it is rejected here the same way
             ' as a typed zero.
-            If decCan = 0 Then
+            If decCan <= 0 Then
                 Beep()
                 ErrorProv.SetError(txtRec, "El recuperable debe ser mayor a cero.")
                 txtRec.Focus()
