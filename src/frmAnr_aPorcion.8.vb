@@ -259,10 +259,10 @@ Partial Public Class frmAnr_aPorcion
 
     Private Sub Calcula_totalR()
 
-        intReg = CInt(davCdxR.Count.ToString)
+        Dim intRegR As Integer = CInt(davCdxR.Count.ToString)
         If intI > 0 Then
-            For intI = 1 To intReg
-                strClaveIns = davCdxR.Item(intI - 1)("aIns")
+            For intJ As Integer = 1 To intRegR
+                strClaveIns = davCdxR.Item(intJ - 1)("aIns")
             Next
         End If
     End Sub
@@ -277,6 +277,7 @@ Partial Public Class frmAnr_aPorcion
                         Leer_Costo_PorIva()
                         dr1("aCto") = decCto
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString)
                     End Try
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
