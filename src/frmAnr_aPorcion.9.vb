@@ -253,14 +253,14 @@ Partial Public Class frmAnr_aPorcion
                     txtCan.Text = ""
                     lblUni.Text = ""
                     lblExi2.Text = ""
-                    txtUniX.Text = ""
+                    txtUni.Text = ""
                 End If
             Else
                 lblIns.Text = ""
                 txtCan.Text = ""
                 lblUni.Text = ""
                 lblExi2.Text = ""
-                txtUniX.Text = ""
+                txtUni.Text = ""
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
@@ -383,6 +383,7 @@ Partial Public Class frmAnr_aPorcion
         ' strCtaAlm is cleared first so a missing warehouse leaves no account. strNomAlm is not
         ' cleared and keeps its last value when the read fails.
         strCtaAlm = ""
+        strAlmacen = ""
         Try
             bolExisteAlm = False
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -460,11 +461,11 @@ Partial Public Class frmAnr_aPorcion
         txtCan.Text = ""
         lblUni.Text = ""
         lblExi2.Text = ""
-        txtUniX.Enabled = True
-        txtUniX.Text = ""
+        txtUni.Enabled = True
+        txtUni.Text = ""
         Autoriza_Unitario()
         txtCan.Enabled = False
-        txtUniX.Enabled = False
+        txtUni.Enabled = False
         btnLimpiar.Visible = False
         txtTipIns.Focus()
     End Sub
