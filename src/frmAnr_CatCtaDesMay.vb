@@ -112,7 +112,7 @@ Public Class frmAnr_CatCtaDesMay
 
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFilNombre = Replace(txtNombre.Text, "'", "''")
+            strFilNombre = EscapaLike(txtNombre.Text)
             strFiltro = "(aCve LIKE '" & strFilNombre & "*' OR aDes LIKE '*" & strFilNombre & "*')"
         End If
         davCta.RowFilter = strFiltro

@@ -131,7 +131,7 @@ Public Class frmAnr_ConsultaInsumos
 
         strFiltro = strFilTip
         If txtNombre.Text <> "" Then
-            strFilNombre = Replace(txtNombre.Text, "'", "''")
+            strFilNombre = EscapaLike(txtNombre.Text)
             If bolUpc Then
                 strFilNombre = "(aUpc LIKE '*" & strFilNombre & "*')"
             Else

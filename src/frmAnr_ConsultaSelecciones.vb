@@ -120,7 +120,7 @@ Public Class frmAnr_ConsultaSelecciones
 
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFilNombre = Replace(txtNombre.Text, "'", "''")
+            strFilNombre = EscapaLike(txtNombre.Text)
             strFiltro = "(aCve LIKE '" & strFilNombre & "*' OR aDes LIKE '*" & strFilNombre & "*')"
         End If
         davSel.RowFilter = strFiltro

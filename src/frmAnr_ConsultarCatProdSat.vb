@@ -113,7 +113,7 @@ Public Class frmAnr_ConsultarCatProdSat
 
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFilNombre = Replace(txtNombre.Text, "'", "''")
+            strFilNombre = EscapaLike(txtNombre.Text)
             strFiltro = "(aCve LIKE '" & strFilNombre & "*' OR aDes LIKE '*" & strFilNombre & "*')"
         End If
         davSat.RowFilter = strFiltro
