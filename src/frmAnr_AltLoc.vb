@@ -332,7 +332,7 @@ Public Class frmAnr_AltLoc
         Finally
             cmdIar.Dispose()
             dapIar.Dispose()
-            darIar.Close()
+            If darIar IsNot Nothing Then darIar.Close()
             cnnBDOpeIar.Close()
             cnnBDOpeIar.Dispose()
         End Try

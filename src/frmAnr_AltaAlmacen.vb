@@ -151,7 +151,7 @@ Public Class frmAnr_AltaAlmacen
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdAlm.Dispose()
-            darAlm.Close()
+            If darAlm IsNot Nothing Then darAlm.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -246,7 +246,7 @@ Public Class frmAnr_AltaAlmacen
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdAlm.Dispose()
-            darAlm.Close()
+            If darAlm IsNot Nothing Then darAlm.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

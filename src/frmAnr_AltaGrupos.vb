@@ -138,7 +138,7 @@ Public Class frmAnr_AltaGrupos
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -228,7 +228,7 @@ Public Class frmAnr_AltaGrupos
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

@@ -586,7 +586,7 @@ Partial Public Class frmAnr_AltaInsMpCto
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

@@ -180,7 +180,7 @@ Partial Public Class frmAnr_AltaInsMpCto
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
         End Try
     End Sub
     Private Sub Existe_Upc()
@@ -203,7 +203,7 @@ Partial Public Class frmAnr_AltaInsMpCto
         Finally
             cmdUpc.Dispose()
             dapUpc.Dispose()
-            darUpc.Close()
+            If darUpc IsNot Nothing Then darUpc.Close()
             cnnBDOpeUpc.Close()
             cnnBDOpeUpc.Dispose()
         End Try
@@ -229,7 +229,7 @@ Partial Public Class frmAnr_AltaInsMpCto
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDOpeCdx.Close()
             cnnBDOpeCdx.Dispose()
         End Try
@@ -280,7 +280,7 @@ Partial Public Class frmAnr_AltaInsMpCto
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -324,7 +324,7 @@ Partial Public Class frmAnr_AltaInsMpCto
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpeIva.Close()
             cnnBDOpeIva.Dispose()
         End Try

@@ -520,7 +520,7 @@ Partial Public Class frmAnr_AltaInsMpCto
         Finally
             cmdInsBas.Dispose()
             dapInsBas.Dispose()
-            darInsBas.Close()
+            If darInsBas IsNot Nothing Then darInsBas.Close()
             cnnBDOpeInsBas.Close()
             cnnBDOpeInsBas.Dispose()
         End Try

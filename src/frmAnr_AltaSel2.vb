@@ -145,7 +145,7 @@ Public Class frmAnr_AltaSel2
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -235,7 +235,7 @@ Public Class frmAnr_AltaSel2
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

@@ -89,7 +89,7 @@ Public Class frmAnr_AsignarSel
             MessageBox.Show(ex.Message.ToString())
         Finally
             cmdIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

@@ -95,7 +95,7 @@ Partial Public Class frmAnr_ConsultarDocs2
         Finally
             cmdProveedores.Dispose()
             dapProveedores.Dispose()
-            darProveedores.Close()
+            If darProveedores IsNot Nothing Then darProveedores.Close()
             cnnBDOpePrv.Close()
             cnnBDOpePrv.Dispose()
         End Try
@@ -141,7 +141,7 @@ Partial Public Class frmAnr_ConsultarDocs2
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDOpeCiu.Close()
             cnnBDOpeCiu.Dispose()
         End Try
@@ -353,7 +353,7 @@ Partial Public Class frmAnr_ConsultarDocs2
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

@@ -533,7 +533,7 @@ Partial Public Class frmAnr_MenuPrincipal
         Finally
             cmdDatos.Dispose()
 
-            darTemp.Close()
+            If darTemp IsNot Nothing Then darTemp.Close()
 
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()

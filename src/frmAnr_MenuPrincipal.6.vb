@@ -91,7 +91,7 @@ Partial Public Class frmAnr_MenuPrincipal
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -244,7 +244,7 @@ Partial Public Class frmAnr_MenuPrincipal
         Finally
             cmdLic.Dispose()
             dapLic.Dispose()
-            darLic.Close()
+            If darLic IsNot Nothing Then darLic.Close()
         End Try
 
     End Sub
@@ -275,7 +275,7 @@ Partial Public Class frmAnr_MenuPrincipal
         Finally
             cmdLic.Dispose()
             dapLic.Dispose()
-            darLic.Close()
+            If darLic IsNot Nothing Then darLic.Close()
         End Try
         '---- Determina si se actualiza o si se da de alta el uso del sistema
         Select Case bolexisteUso
@@ -504,7 +504,7 @@ Partial Public Class frmAnr_MenuPrincipal
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try

@@ -550,7 +550,7 @@ Partial Public Class frmAnr_PorPeso
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDOpeFol.Close()
             cnnBDOpeFol.Dispose()
         End Try
@@ -576,7 +576,7 @@ Partial Public Class frmAnr_PorPeso
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

@@ -422,7 +422,7 @@ Partial Public Class frmAnr_PorPeso
         Finally
             cmdIns2.Dispose()
             dapIns2.Dispose()
-            darIns2.Close()
+            If darIns2 IsNot Nothing Then darIns2.Close()
             cnnBDOpeIns2.Close()
             cnnBDOpeIns2.Dispose()
         End Try
@@ -511,7 +511,7 @@ Partial Public Class frmAnr_PorPeso
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try

@@ -446,7 +446,7 @@ Partial Public Class frmAnr_PorPorcion
         Finally
             cmdIns2.Dispose()
             dapIns2.Dispose()
-            darIns2.Close()
+            If darIns2 IsNot Nothing Then darIns2.Close()
             cnnBDOpeIns2.Close()
             cnnBDOpeIns2.Dispose()
 

@@ -27,7 +27,7 @@ Partial Public Class frmAnr_PorPorcion
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -337,7 +337,7 @@ Partial Public Class frmAnr_PorPorcion
         Finally
             cmdTipPol.Dispose()
             dapTipPol.Dispose()
-            darTipPol.Close()
+            If darTipPol IsNot Nothing Then darTipPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try

@@ -211,7 +211,7 @@ Partial Public Class frmAnr_ProdRen
         Finally
             cmdIns2.Dispose()
             dapIns2.Dispose()
-            darIns2.Close()
+            If darIns2 IsNot Nothing Then darIns2.Close()
             cnnBDOpeIns2.Close()
             cnnBDOpeIns2.Dispose()
         End Try

@@ -461,7 +461,7 @@ Partial Public Class frmAnr_StockInv
             cmdGpo.Dispose()
             dapGpo.Dispose()
             If Not darGpo Is Nothing Then
-                darGpo.Close()
+                If darGpo IsNot Nothing Then darGpo.Close()
             End If
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
@@ -1165,7 +1165,7 @@ Partial Public Class frmAnr_StockInv
             cmdIns.Dispose()
             dapIns.Dispose()
             If Not darIns Is Nothing Then
-                darIns.Close()
+                If darIns IsNot Nothing Then darIns.Close()
             End If
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()

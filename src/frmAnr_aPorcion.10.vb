@@ -190,7 +190,7 @@ Partial Public Class frmAnr_aPorcion
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -303,7 +303,7 @@ Partial Public Class frmAnr_aPorcion
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDOpeFol.Close()
             cnnBDOpeFol.Dispose()
         End Try
@@ -339,7 +339,7 @@ Partial Public Class frmAnr_aPorcion
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

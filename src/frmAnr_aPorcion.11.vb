@@ -262,7 +262,7 @@ Partial Public Class frmAnr_aPorcion
             MessageBox.Show(ex.Message.ToString)
         Finally
             dapCdx3.Dispose()
-            darCdx3.Close()
+            If darCdx3 IsNot Nothing Then darCdx3.Close()
         End Try
     End Sub
     Private Sub Actualizar_Costo()
@@ -403,7 +403,7 @@ Partial Public Class frmAnr_aPorcion
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try

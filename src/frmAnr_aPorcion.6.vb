@@ -587,7 +587,7 @@ Partial Public Class frmAnr_aPorcion
         Finally
             cmdIfi.Dispose()
             dapIfi.Dispose()
-            darIfi.Close()
+            If darIfi IsNot Nothing Then darIfi.Close()
             cnnBDOpeIfi.Close()
             cnnBDOpeIfi.Dispose()
         End Try
