@@ -375,7 +375,7 @@ Partial Public Class frmAnr_PorPeso
             Catch ex As Exception
                 decCan = 0
             End Try
-            If decCan = 0 Then
+            If decCan <= 0 Then
                 Beep()
                 ErrorProv.SetError(txtRec, "El recuperable debe ser mayor a cero.")
                 txtRec.Focus()

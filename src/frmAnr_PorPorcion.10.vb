@@ -376,7 +376,7 @@ Partial Public Class frmAnr_PorPorcion
             Catch ex As Exception
                 decCan = 0
             End Try
-            If decCan = 0 Then
+            If decCan <= 0 Then
                 Beep()
                 ErrorProv.SetError(txtRec, "El recuperable debe ser mayor a cero.")
                 txtRec.Focus()
