@@ -121,6 +121,12 @@ Public Class AltaInsMpTests
                      TestEnv.CallPrivate(f, "txtPreVta_LostFocus", f.txtPreVta, EventArgs.Empty)
                      Assert.Equal("50.0", f.lblPorVta.Text)          ' cost as % of the price
                      Assert.Equal("23.20", f.lblPreVtaIva.Text)      ' with the 16 % of VAT table 0
+                     ' A price typed with VAT loses it once, however often the box is left.
+                     f.chkIva.Checked = True
+                     f.txtPreVta.Text = "23.20" : f.txtPreVta.Modified = True
+                     TestEnv.CallPrivate(f, "txtPreVta_LostFocus", f.txtPreVta, EventArgs.Empty)
+                     TestEnv.CallPrivate(f, "txtPreVta_LostFocus", f.txtPreVta, EventArgs.Empty)
+                     Assert.Equal("20.00", f.txtPreVta.Text)
                      f.GuardarToolStripButton.PerformClick()
                  End Sub)
         Dim r = TestEnv.Table("BDOpe", "SELECT OpeIns_Des, OpeIns_Pve, OpeIns_Pco FROM OpeIns WHERE OpeIns_Cve = @p0", cve)

@@ -39,6 +39,11 @@ Public Class JobTestsA
             Key(f, "txtIesp_KeyDown", f.txtIesp)
             f.GuardarToolStripButton.PerformClick()
             Assert.Equal(9.25D, CDec(TestEnv.Scalar("BDOpe", "SELECT OpeIesp_Por FROM OpeIesp WHERE OpeIesp_Cve = '07'")))
+            ' A rate typed without Enter is the one saved.
+            entra("7", "")
+            f.txtIesp.Text = "9.5"
+            f.GuardarToolStripButton.PerformClick()
+            Assert.Equal(9.5D, CDec(TestEnv.Scalar("BDOpe", "SELECT OpeIesp_Por FROM OpeIesp WHERE OpeIesp_Cve = '07'")))
             ' An ingredient that uses the table blocks its deletion.
             TestEnv.Exec("BDOpe", "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Iesp) VALUES ('9IEP01', 'CON IEPS', '07')")
             entra("7", "")
@@ -236,10 +241,10 @@ Public Class JobTestsA
 
     <Fact>
     Public Sub ProductionIsProgrammedModifiedAndDeleted()
-        For Each q In {"DELETE FROM OpeProgRen WHERE OpeProgRen_Gpo = '954'", "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '954'",
+        For Each q In {"DELETE FROM OpeProgRen WHERE OpeProgRen_Gpo IN ('954', '957')", "DELETE FROM OpeGpo WHERE OpeGpo_Clave IN ('954', '957')",
                        "DELETE FROM OpeAlm WHERE OpeAlm_Clave IN ('954', '955')", "DELETE FROM OpeIns WHERE OpeIns_Cve = '195400'",
                        "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco) VALUES ('195400', 'PAN', 'PZA')",
-                       "INSERT INTO OpeGpo VALUES ('954', 'PANADERIA', '195400', 10)",
+                       "INSERT INTO OpeGpo VALUES ('954', 'PANADERIA', '195400', 10), ('957', 'REPOSTERIA', '195400', 10)",
                        "INSERT INTO OpeAlm VALUES ('954', 'ALMACEN 954', '1101 0001 0000 0000', 'ALM'), ('955', 'ALMACEN 955', '1101 0002 0000 0000', 'ALM')"}
             TestEnv.Exec("BDOpe", q)
         Next
@@ -260,20 +265,31 @@ Public Class JobTestsA
             Key(f, "txtCan_KeyDown", f.txtCan)
             folio = CInt(TestEnv.Scalar("BDOpe", "SELECT OpeFol_FolPdr FROM OpeFol WHERE OpeFol_Cve = '0001'")).ToString("00000000")
             Assert.Equal({$"{folio} L2 T3 D5 954>955 4 0"}, prog())
-            Dim fila = Sub()
+            Dim fila = Sub(fol As String)
                            For i = 0 To CType(f.grdCdx.DataSource, DataView).Count - 1
-                               If CStr(f.grdCdx(i, 0)) = folio Then f.grdCdx.CurrentRowIndex = i
+                               If CStr(f.grdCdx(i, 0)) = fol Then f.grdCdx.CurrentRowIndex = i
                            Next
                            TestEnv.CallPrivate(f, "grdCdx_Click", f.grdCdx, EventArgs.Empty)
                        End Sub
-            fila()
+            fila(folio)
             f.txtCan.Text = "6"
             Key(f, "txtCan_KeyDown", f.txtCan)
             Assert.Equal({$"{folio} L2 T3 D5 954>955 6 0"}, prog())
-            fila()
+            ' A folio of another group with the same stores takes its new quantity too.
+            TestEnv.Exec("BDOpe", "INSERT INTO OpeProgRen VALUES ('95700001', now(), '957', '2', '3', '5', '954', '955', 3, '0')")
+            f.btnDia5.PerformClick()
+            fila(folio)
+            fila("95700001")
+            Assert.True(f.txtCan.Enabled)
+            f.txtCan.Text = "7"
+            Key(f, "txtCan_KeyDown", f.txtCan)
+            Assert.Equal(7D, CDec(TestEnv.Scalar("BDOpe", "SELECT OpeProgRen_Can FROM OpeProgRen WHERE OpeProgRen_Fol = '95700001'")))
+            fila(folio)
             f.btnBorrar.PerformClick()
         End Sub)
         Assert.Empty(prog())
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeProgRen WHERE OpeProgRen_Gpo = '957'")
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '957'")
     End Sub
 
     <Fact>
@@ -308,8 +324,11 @@ Public Class JobTestsA
                                d.Answer(DialogResult.Cancel)
                            End Sub)
             f.ModificarToolStripButton1.PerformClick()
+            ' Actualizar scales the list again by the folio's quantity, not an ingredient's.
+            f.ActualizarToolStripButton1.PerformClick()
+            pesos &= ";" & String.Join(",", CType(f.grdCdx2.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) $"{r("aIns")} {r("aPes"):0.00}"))
         End Sub)
-        Assert.Equal("195601 2.00,195602 1.00", pesos)
+        Assert.Equal("195601 2.00,195602 1.00;195601 2.00,195602 1.00", pesos)
         Assert.Equal("1", TestEnv.Scalar("BDOpe", "SELECT OpeProgRen_Sta FROM OpeProgRen WHERE OpeProgRen_Fol = '95600001'"))
         Assert.Equal(GetType(frmAnr_StockInv), abierto)
         Assert.Equal({"956 195601 0.50", "956 195602 0.25"},

@@ -91,6 +91,9 @@ Public Class JobTestsB
                                   f.txtRec.Text = "11"
                                   Key(f, "txtRec_KeyDown", f.txtRec)
                                   pasos = {f.ErrorProv.GetError(f.txtRec)}
+                                  f.txtRec.Text = "-2"
+                                  Key(f, "txtRec_KeyDown", f.txtRec)
+                                  pasos = pasos.Concat({f.ErrorProv.GetError(f.txtRec)}).ToArray()
                                   f.txtRec.Text = "8"
                                   Key(f, "txtRec_KeyDown", f.txtRec)
                                   f.txtTipInsX.Text = "1"
@@ -107,7 +110,7 @@ Public Class JobTestsB
                                   f.GuardarToolStripButton.PerformClick()
                               End Sub, Sub() menu.AltaInsumosAPorciónToolStripMenuItem.PerformClick())
                    End Sub)
-        Assert.Equal({"El recuperable, debe ser menor al peso total", "2", "380.00", "10.0000", "2.0000", "20.0", "47.5000",
+        Assert.Equal({"El recuperable, debe ser menor al peso total", "El recuperable debe ser mayor a cero.", "2", "380.00", "10.0000", "2.0000", "20.0", "47.5000",
                       "0.2000", "9.5000", "380.00", "380.00", "380.00"}, pasos)
         ' The yield: 10 kg at 38 in, 40 portions at 9.5 out, type "2"; its folio comes from sp_FolioRen.
         Dim ren = Filas(TestEnv.Table("BDOpe", "SELECT * FROM OpeRen WHERE OpeRen_Alo = '861'")).Single().Split("|"c)
@@ -166,6 +169,9 @@ Public Class JobTestsB
                                   f.cmbTip.SelectedIndex = 3
                                   f.txtNombre.Text = "CONSULTA B"
                                   vistos.Add(folios(f))
+                                  ' A % typed in the name is a character, not a wildcard.
+                                  f.txtNombre.Text = "CONSULTA 100% B"
+                                  vistos.Add(folios(f))
                                   f.txtNombre.Text = ""
                                   f.dtpFechaFin.Value = Today.AddDays(-1)
                                   vistos.Add(folios(f))
@@ -173,6 +179,9 @@ Public Class JobTestsB
                               End Sub, Sub() menu.RepAnalisisDeRendimientoToolStripMenuItem.PerformClick())
                        Dentro(Sub(frm)
                                   Dim f = CType(frm, frmAnr_ConsultarRendimientos)
+                                  ' Borrar with no row left asks nothing.
+                                  f.txtFol.Text = "X"
+                                  f.BorrarToolStripButton1.PerformClick()
                                   f.txtFol.Text = "98500001"
                                   TestEnv.ExpectMessage(msgs, DialogResult.Yes)
                                   f.BorrarToolStripButton1.PerformClick()
@@ -180,7 +189,7 @@ Public Class JobTestsB
                                   vistos.Add(folios(f))
                               End Sub, Sub() menu.BorrarRendimientosToolStripMenuItem.PerformClick())
                    End Sub)
-        Assert.Equal({"98500001,98500002", "98500001", "98500002", "", "False", "98500002"}, vistos)
+        Assert.Equal({"98500001,98500002", "98500001", "98500002", "", "", "False", "98500002"}, vistos)
         Assert.StartsWith("Desea borrar el Análisis de Rendimiento?", msgs.Single())
         Assert.Contains("Folio    : 98500001", msgs(0))
         Assert.Equal("98500002", S(TestEnv.Scalar("BDOpe", "SELECT string_agg(OpeRen_Fol, ',') FROM OpeRen WHERE OpeRen_Fol LIKE '985000%'")))

@@ -49,6 +49,8 @@ Public Class LookupTests
                        ' The catalogue (modTip 4) lists every type.
                        modTip = 4 : modTipIns = 0
                        Assert.Equal(3, Pick(New frmAnr_ConsultaInsumos, "LKP6"))
+                       ' A % typed in the box is a character, not a wildcard.
+                       Assert.Equal(0, Pick(New frmAnr_ConsultaInsumos, "LKP6 100% HARINA", 0, Keys.Escape))
                        ' UPC lookup (modTip 0): the box searches the UPC, the UPC is handed on too.
                        modTip = 0
                        Assert.Equal(1, Pick(New frmAnr_ConsultaInsumos, "99660100"))

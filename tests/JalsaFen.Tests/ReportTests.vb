@@ -271,4 +271,14 @@ Public Class ReportTests
         Assert.Contains("Folio = " & folio, IO.File.ReadAllText(pdf))
         Assert.Empty(TestEnv.Unexpected)
     End Sub
+
+    ''' <summary>The total in words printed on the documents: cents that round to 100 carry into the pesos.</summary>
+    <Fact>
+    Public Sub AmountInWordsCarriesCentsRoundedToAWholePeso()
+        Dim c As New claseImporteAtexto
+        c.Clase_DblImporte = 12.996
+        c.Clase_StrMoneda = "P"
+        c.Clase_ConvierteImporteAtexto()
+        Assert.StartsWith("(TRECE PESOS 00/100", c.Clase_StrImporte)
+    End Sub
 End Class

@@ -245,6 +245,10 @@ Public Class YieldFormTests
                               Consulta(f.mnuConAlm, "891")
                               pasos = {f.lblAlm.Text, f.txtAlm.Enabled, f.txtAld.Enabled}
                               Analiza(f, "89", "8")
+                              ' A key with no ingredient leaves the analysed ingredient's cost as it was.
+                              f.txtTipIns.Text = "1"
+                              f.txtIns.Text = "89199"
+                              pasos = pasos.Concat({f.txtUniX.Text}).ToArray()
                               ' Outputs at the recovered kilo's cost, the first from the lookup of its menu (it is read
                               ' although only its type differs from the one shown); a zero weight is refused, then corrected.
                               f.txtTipIns.Text = "0"
@@ -267,7 +271,7 @@ Public Class YieldFormTests
                               ' The "Alta de ..." items of both menus open their forms.
                               altas = {Alta(f.mnuAltAlm), Alta(f.mnuAltIns)}
                           End Sub)
-        Assert.Equal(New Object() {"ORIGEN 891", False, True, "FILETE", "Debe indicar un importe", 0, "62.5000", "2", "500.00", "8.0000", "500.00"}, pasos)
+        Assert.Equal(New Object() {"ORIGEN 891", False, True, "50.0000", "FILETE", "Debe indicar un importe", 0, "62.5000", "2", "500.00", "8.0000", "500.00"}, pasos)
         Assert.Equal("ORIGEN 891", aloDes)
         Assert.Equal({"frmAnr_AltaAlmacen", "frmAnr_AltaInsMp"}, altas)
         Dim movs = TestEnv.Table("BDOpe", "SELECT OpeMov_Ins, OpeMov_Can, OpeMov_Uni, OpeMov_Pes FROM OpeMov WHERE OpeMov_Cve = @p0 ORDER BY OpeMov_Ins", "10892891" & folio)
