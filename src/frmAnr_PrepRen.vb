@@ -1271,7 +1271,7 @@ FinIntBtnDia:
         Calcular_Peso()
         Asignar_colorAmarillo()
     End Sub
-    Private Sub ToolStripComboBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
+    Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         Select Case ToolStripComboBox1.SelectedIndex
             Case 0
                 ImprimirToolStripButton.ToolTipText = "Imprimir listado de folios"
