@@ -143,7 +143,7 @@ Partial Public Class frmAnr_aPorcion
     End Sub
 
     Private Sub Crear_CdxR()
-        intReg = CInt(davCdx.Count.ToString)
+        intReg = davCdx.Count
         grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
             strInsR = davCdx.Item(grdCdx.CurrentRowIndex)("aIns")
@@ -259,7 +259,7 @@ Partial Public Class frmAnr_aPorcion
 
     Private Sub Calcula_totalR()
 
-        Dim intRegR As Integer = CInt(davCdxR.Count.ToString)
+        Dim intRegR As Integer = davCdxR.Count
         If intI > 0 Then
             For intJ As Integer = 1 To intRegR
                 strClaveIns = davCdxR.Item(intJ - 1)("aIns")
