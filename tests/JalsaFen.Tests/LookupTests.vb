@@ -1,5 +1,5 @@
 ''' <summary>
-''' The lookup dialogs (issue 6): each is opened as its callers open it (globals set, then
+''' The lookup dialogs: each is opened as its callers open it (globals set, then
 ''' ShowDialog), a row is picked through the dialog's own search box and an Enter pressed on its
 ''' grid, and the key it hands back in its Module1 global is checked.
 ''' </summary>
