@@ -231,7 +231,6 @@ Public Class frmAnr_PrepRen
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
         ' The row is read only when the view has rows; each read falls back to empty or 0.
         If davCdx.Count > 0 Then
-            '2.0
             Try
                 strFol = grdCdx.Rows(grdCdx.CurrentCell.RowIndex).Cells("Fol").Value
             Catch ex As Exception
@@ -958,23 +957,23 @@ Public Class frmAnr_PrepRen
         Try
             With davCdx2.AddNew
                 .BeginEdit()
-                .Item("aGpo") = strCveGpo               '2.1
-                .Item("aDgp") = strDesGpo               '2.2
-                .Item("aIns") = strCveIns               '3.1
-                .Item("aDes") = strDes                  '3.2
-                .Item("aUni") = strUni                  '3.3
-                .Item("aPco") = decPco                  '3.3.1
-                .Item("aCan") = decCanX                 '3.3.2
-                .Item("aUan") = strUan                  '4.1
-                .Item("aPrv") = strCvePrv               '4.2
-                .Item("aUpc") = strCveUpc               '4.3
-                .Item("aFco") = decFco                  '4.4
-                .Item("aEnt") = decEnt                  '4.5
-                .Item("aSue") = decSue                  '4.6
-                .Item("aInv") = decInv                  '4.7
-                .Item("aPes") = decPes                  '4.8  
-                .Item("aInsGpo") = strInsGpo            '4.9
-                .Item("aCanGpo") = decCanGpo            '4.10
+                .Item("aGpo") = strCveGpo
+                .Item("aDgp") = strDesGpo
+                .Item("aIns") = strCveIns
+                .Item("aDes") = strDes
+                .Item("aUni") = strUni
+                .Item("aPco") = decPco
+                .Item("aCan") = decCanX
+                .Item("aUan") = strUan
+                .Item("aPrv") = strCvePrv
+                .Item("aUpc") = strCveUpc
+                .Item("aFco") = decFco
+                .Item("aEnt") = decEnt
+                .Item("aSue") = decSue
+                .Item("aInv") = decInv
+                .Item("aPes") = decPes
+                .Item("aInsGpo") = strInsGpo
+                .Item("aCanGpo") = decCanGpo
                 .EndEdit()
 
             End With
