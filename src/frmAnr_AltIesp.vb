@@ -344,8 +344,6 @@ Public Class frmAnr_AltIesp
             ' Errors go back to the caller, which shows them and skips Registra_seguridad
             ' after a failed command.
             cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
