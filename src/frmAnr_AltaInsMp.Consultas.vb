@@ -31,8 +31,8 @@ Partial Public Class frmAnr_AltaInsMp
         End If
 		
 		' Reset here so the fallback after the reader closes does not reuse the previous item's
-		' values.
-		strTablaIesp = ""
+		' values, unless chkTabla keeps the table codes, as it keeps strTablaIva.
+		If chkTabla.Checked = False Then strTablaIesp = ""
 		strCveSatDes = ""
 		
 		Try

@@ -56,8 +56,8 @@ Public Class AltaInsMpTests
 
     <Fact>
     Public Sub RegistersAnIngredientWithStockAndCostRowsPerWarehouse()
-        Const cve = "199901", otro = "199905"
-        Limpia(cve) : Limpia(otro) : Catalogos()
+        Const cve = "199901", otro = "199905", nuevo = "199906"
+        Limpia(cve) : Limpia(otro) : Limpia(nuevo) : Catalogos()
         Inserta(otro, "OTRO INSUMO")
         Dim unexpected = TestEnv.Unexpected.Count
         Dim tipo As Integer
@@ -77,6 +77,7 @@ Public Class AltaInsMpTests
                      Assert.Equal("16.00", f.lblIva.Text)           ' seeded by db/BDOpe.sql
                      f.txtIesp.Text = "05"
                      Assert.Equal("8.00", f.lblIesp.Text)
+                     f.chkTabla.Checked = True                       ' keep both tables for the next ingredients
                      Assert.True(f.CheckBox3.Enabled)
                      f.CheckBox3.Checked = True
                      ' Refused: the UPC of another ingredient.
@@ -89,6 +90,9 @@ Public Class AltaInsMpTests
                      ' Saved: the form is blank again and waits for the next key.
                      Assert.Equal("", f.txtIns.Text)
                      Assert.False(f.GuardarToolStripButton.Enabled)
+                     ' A new key starts with the kept tables.
+                     Clave(f, nuevo)
+                     Assert.Equal({"0", "05"}, {f.txtIva.Text, f.txtIesp.Text})
                  End Sub)
         Assert.Equal("Este campo requiere información", sinDescripcion)
         Assert.Equal("Ya existe este Upc / Sku", upcRepetido)
