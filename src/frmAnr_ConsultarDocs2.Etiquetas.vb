@@ -92,6 +92,11 @@ Partial Public Class frmAnr_ConsultarDocs2
         Catch ex As Exception
             strFol2 = ""
         End Try
+        Try
+            strFecCad2 = dtpFecCad.Text
+        Catch ex As Exception
+            strFecCad2 = ""
+        End Try
     End Sub
 
 
@@ -284,8 +289,8 @@ Partial Public Class frmAnr_ConsultarDocs2
 
         Catch ex As Exception
         Finally
-            br.Close()
-            fs.Close()
+            If br IsNot Nothing Then br.Close()
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Sub
 

@@ -225,6 +225,31 @@ Public Class ReportTests
         Next
         Assert.Equal("EMPRESA DE PRUEBA", rpt.ParameterValue("NombreEmpresa"))
         Assert.Empty(TestEnv.Unexpected)
+        ' Two labels a row: the second label of a row carries the expiry date too.
+        Dim caducidad As String = Nothing
+        TestEnv.Ui(Sub()
+                       Dim f = OpenDocument()
+                       caducidad = f.dtpFecCad.Text
+                       f.cmbEti.SelectedIndex = 1
+                       TestEnv.ExpectMessage(msgs, DialogResult.Yes)
+                       ExpectReport()
+                       f.EtiquetasToolStripButton1.PerformClick()
+                   End Sub)
+        Assert.Equal({"981101", "981102"}, Column("aIns1"))
+        Assert.Equal({"981101", ""}, Column("aIns2"))
+        Assert.Equal({caducidad, ""}, Column("aFecCad2"))
+        ' No QR image can be written and there is no fallback image: the labels still print, without images.
+        rows = Nothing
+        TestEnv.Ui(Sub()
+                       Dim f = OpenDocument()
+                       mPathBmp = IO.Path.Combine(IO.Path.GetTempPath(), "sin-carpeta-q83") & IO.Path.DirectorySeparatorChar
+                       f.cmbEti.SelectedIndex = 0
+                       TestEnv.ExpectMessage(msgs, DialogResult.Yes)
+                       ExpectReport()
+                       f.EtiquetasToolStripButton1.PerformClick()
+                   End Sub)
+        Assert.Equal({"981101", "981101", "981102"}, Column("aIns1"))
+        Assert.Empty(TestEnv.Unexpected)
     End Sub
 
     ''' <summary>
