@@ -240,6 +240,8 @@ Partial Public Class frmAnr_aPorcion
         strAld = txtAld.Text.Trim
         strTipRen = "2"
         Registrar_DocumentoRen()
+        ' A yield that could not be saved gets no stock documents.
+        If bolError = True Then Exit Sub
 
         'Grabando documento de Salida por rendimeinto a porcion 
         strAlo = txtAlm.Text.Trim
@@ -265,6 +267,7 @@ Partial Public Class frmAnr_aPorcion
     End Sub
 
     Private Sub Registrar_DocumentoRen()
+        bolError = False
         strIns = txtTipInsX.Text + txtInsX.Text
         Try
             ' Average cost per kilo is the grid value total divided by the total weight, both read

@@ -76,30 +76,33 @@ Public Class JobTestsB
     Public Sub IngredientsToPortionsIsRecordedAndSaved()
         Datos("86")
         Dim antes = FolioRen()
-        Dim pasos As String() = Nothing, rep As String() = Nothing
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeRen WHERE OpeRen_Alo = '869'")
+        Dim pasos As String() = Nothing, rep As String() = Nothing, tomado As String = Nothing, msgs As New List(Of String)
         TestEnv.Ui(Sub()
                        Dim menu = Entra("86")
                        Dentro(Sub(frm)
                                   Dim f = CType(frm, frmAnr_aPorcion)
-                                  f.txtAld.Text = "862"
-                                  For Each r In {"101|6", "102|4"}
-                                      f.txtTipIns.Text = "1"
-                                      f.txtIns.Text = "86" & r.Split("|"c)(0)
-                                      f.txtCan.Text = r.Split("|"c)(1)
-                                      Key(f, "txtCan_KeyDown", f.txtCan)
-                                  Next
-                                  f.txtRec.Text = "11"
-                                  Key(f, "txtRec_KeyDown", f.txtRec)
-                                  pasos = {f.ErrorProv.GetError(f.txtRec)}
-                                  f.txtRec.Text = "-2"
-                                  Key(f, "txtRec_KeyDown", f.txtRec)
-                                  pasos = pasos.Concat({f.ErrorProv.GetError(f.txtRec)}).ToArray()
-                                  f.txtRec.Text = "8"
-                                  Key(f, "txtRec_KeyDown", f.txtRec)
-                                  f.txtTipInsX.Text = "1"
-                                  f.txtInsX.Text = "86103"
-                                  f.txtCanX.Text = "40"
-                                  Key(f, "txtCanX_KeyDown", f.txtCanX)
+                                  ' The ingredients, the recoverables typed (the last one taken) and the portions.
+                                  Dim captura = Sub(recuperables As String())
+                                                    f.txtAld.Text = "862"
+                                                    For Each r In {"101|6", "102|4"}
+                                                        f.txtTipIns.Text = "1"
+                                                        f.txtIns.Text = "86" & r.Split("|"c)(0)
+                                                        f.txtCan.Text = r.Split("|"c)(1)
+                                                        Key(f, "txtCan_KeyDown", f.txtCan)
+                                                    Next
+                                                    For Each rec In recuperables
+                                                        f.txtRec.Text = rec
+                                                        Key(f, "txtRec_KeyDown", f.txtRec)
+                                                        If rec <> "8" Then pasos = pasos.Concat({f.ErrorProv.GetError(f.txtRec)}).ToArray()
+                                                    Next
+                                                    f.txtTipInsX.Text = "1"
+                                                    f.txtInsX.Text = "86103"
+                                                    f.txtCanX.Text = "40"
+                                                    Key(f, "txtCanX_KeyDown", f.txtCanX)
+                                                End Sub
+                                  pasos = {}
+                                  captura({"11", "-2", "8"})
                                   pasos = pasos.Concat({f.lblReg.Text, f.lblTot.Text, f.lblTotPeso.Text, f.lblMer.Text, f.lblPorMer.Text, f.lblUniY.Text,
                                                         f.lblPesUniX.Text, f.txtUniX.Text, f.lblExtX.Text, f.lblDebe.Text, f.lblHaber.Text}).ToArray()
                                   TestEnv.Expect(Sub(r)
@@ -108,10 +111,19 @@ Public Class JobTestsB
                                                      r.Answer(DialogResult.OK)
                                                  End Sub)
                                   f.GuardarToolStripButton.PerformClick()
+                                  ' Once more, with the next yield folio taken already: the yield is refused and gets no documents.
+                                  tomado = Format(FolioRen() + 1, "00000000")
+                                  TestEnv.Exec("BDOpe", "INSERT INTO OpeRen (OpeRen_Fol, OpeRen_Alo) VALUES (@p0, '869')", tomado)
+                                  captura({"8"})
+                                  TestEnv.ExpectMessage(msgs)
+                                  TestEnv.Expect(Sub(r) r.Answer(DialogResult.OK))
+                                  f.GuardarToolStripButton.PerformClick()
                               End Sub, Sub() menu.AltaInsumosAPorciónToolStripMenuItem.PerformClick())
                    End Sub)
         Assert.Equal({"El recuperable, debe ser menor al peso total", "El recuperable debe ser mayor a cero.", "2", "380.00", "10.0000", "2.0000", "20.0", "47.5000",
                       "0.2000", "9.5000", "380.00", "380.00", "380.00"}, pasos)
+        Assert.StartsWith("Error al actualizar datos:", msgs.Single())
+        Assert.Equal(0, CInt(TestEnv.Scalar("BDOpe", "SELECT COUNT(*) FROM OpeDoc WHERE OpeDoc_Fac = @p0", tomado)))
         ' The yield: 10 kg at 38 in, 40 portions at 9.5 out, type "2"; its folio comes from sp_FolioRen.
         Dim ren = Filas(TestEnv.Table("BDOpe", "SELECT * FROM OpeRen WHERE OpeRen_Alo = '861'")).Single().Split("|"c)
         Dim folio = ren(0)
