@@ -207,6 +207,8 @@ Partial Public Class frmAnr_PorPeso
         strAld = txtAld.Text.Trim
         strTipRen = "1"
         Registrar_DocumentoRen()
+        ' A yield that could not be saved gets no stock documents.
+        If bolError = True Then Exit Sub
 
         'Grabando documento de Salida del insumo analizado
         strAlo = txtAlm.Text.Trim
@@ -229,6 +231,7 @@ Partial Public Class frmAnr_PorPeso
     End Sub
 
     Private Sub Registrar_DocumentoRen()
+        bolError = False
         strIns = txtTipInsX.Text + txtInsX.Text
         strFechaG = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
         Asigna_Valores()
@@ -380,6 +383,7 @@ Partial Public Class frmAnr_PorPeso
             Next
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

@@ -115,6 +115,8 @@ Partial Public Class frmAnr_PorPorcion
         strAld = txtAld.Text.Trim
         strTipRen = "0"
         Registrar_DocumentoRen()
+        ' A yield that could not be saved gets no stock documents.
+        If bolError = True Then Exit Sub
 
         'Grabando documento de Salida del insumo analizado
         strAlo = txtAlm.Text.Trim
@@ -137,6 +139,7 @@ Partial Public Class frmAnr_PorPorcion
     End Sub
 
     Private Sub Registrar_DocumentoRen()
+        bolError = False
         strIns = txtTipInsX.Text + txtInsX.Text
         strFechaG = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
         Asigna_Valores()
@@ -270,6 +273,7 @@ Partial Public Class frmAnr_PorPorcion
             Next
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

@@ -152,6 +152,19 @@ Public Class YieldFormTests
         Return CInt(TestEnv.Scalar("BDOpe", "SELECT OpeFol_FolRen FROM OpeFol WHERE OpeFol_Cve = '0001'"))
     End Function
 
+    ''' <summary>The yield typed again by captura and saved with the next yield folio taken already
+    ''' (by a yield of p9): the error is shown, and the refused yield gets no documents.</summary>
+    Private Shared Sub FolioTomado(p As String, guardarBtn As ToolStripButton, captura As Action)
+        Dim tomado = (FolioRen() + 1).ToString("00000000")
+        TestEnv.Exec("BDOpe", "INSERT INTO OpeRen (OpeRen_Fol, OpeRen_Alo) VALUES (@p0, @p1)", tomado, p & "9")
+        captura()
+        Dim msgs As New List(Of String)
+        TestEnv.ExpectMessage(msgs)
+        Guardar(guardarBtn)
+        Assert.StartsWith("Error al actualizar datos:", msgs.Single())
+        Assert.Equal(0, CInt(TestEnv.Scalar("BDOpe", "SELECT COUNT(*) FROM OpeDoc WHERE OpeDoc_Fac = @p0", tomado)))
+    End Sub
+
     <Fact>
     Public Sub PorPesoRecordsAndSavesAYieldOfAGroup()
         Datos("87")
@@ -165,10 +178,14 @@ Public Class YieldFormTests
                               pasos = {f.lblExtX.Text, f.lblMer.Text, f.lblPorMer.Text, f.lblUniY.Text, f.lblReg.Text, f.lblTot.Text, f.lblTotPeso.Text}
                               rep = Guardar(f.GuardarToolStripButton)
                               pasos = pasos.Concat({f.txtFac.Text}).ToArray()
+                              FolioTomado("87", f.GuardarToolStripButton, Sub()
+                                                                              Analiza(f, "87", "8")
+                                                                              Agrupacion("87", f.mnuConGpo)
+                                                                          End Sub)
                           End Sub)
         Assert.Equal({"500.00", "2.0000", "20.0", "62.5000", "2", "500.00", "8.0000", (antes + 2).ToString("00000000")}, pasos)
         Assert.Equal({"frmAnr_ImpReportes", "5", "0", "1", folio, "2", "187101", "10", "8", "62.5", "500", "871", "872"}, rep.Take(13).ToArray())
-        Assert.Equal(antes + 1, FolioRen())
+        Assert.Equal(antes + 2, FolioRen())   ' one folio for the yield, one for the refused one
         Verifica("87", folio, "1", rep, 62.5D, "AR 2")
     End Sub
 
@@ -180,23 +197,27 @@ Public Class YieldFormTests
         Dim rep As String() = Nothing, pasos As String() = Nothing
         Abrir("88", False, Sub(frm)
                                Dim f = CType(frm, frmAnr_PorPorcion)
-                               Analiza(f, "88", "8")
-                               ' Portions: 10 pieces weighing 5 kg, then 6 pieces weighing 3 kg.
-                               For Each r In {"102|10|5", "103|6|3"}
-                                   Dim c = r.Split("|"c)
-                                   f.txtTipIns.Text = "1"
-                                   f.txtIns.Text = "88" & c(0)
-                                   f.txtCan.Text = c(1)
-                                   Key(f, "txtCan_KeyDown", f.txtCan)
-                                   f.txtPes.Text = c(2)
-                                   Key(f, "txtPes_KeyDown", f.txtPes)
-                               Next
+                               Dim captura = Sub()
+                                                 Analiza(f, "88", "8")
+                                                 ' Portions: 10 pieces weighing 5 kg, then 6 pieces weighing 3 kg.
+                                                 For Each r In {"102|10|5", "103|6|3"}
+                                                     Dim c = r.Split("|"c)
+                                                     f.txtTipIns.Text = "1"
+                                                     f.txtIns.Text = "88" & c(0)
+                                                     f.txtCan.Text = c(1)
+                                                     Key(f, "txtCan_KeyDown", f.txtCan)
+                                                     f.txtPes.Text = c(2)
+                                                     Key(f, "txtPes_KeyDown", f.txtPes)
+                                                 Next
+                                             End Sub
+                               captura()
                                pasos = {f.lblReg.Text, f.lblTot.Text, f.lblTotPeso.Text, f.lblDebe.Text}
                                rep = Guardar(f.GuardarToolStripButton)
+                               FolioTomado("88", f.GuardarToolStripButton, captura)
                            End Sub)
         Assert.Equal({"2", "500.00", "8.0000", "500.00"}, pasos)
         Assert.Equal({"frmAnr_ImpReportes", "5", "0", "1", folio, "2", "188101", "10", "8", "62.5", "500", "881", "882"}, rep.Take(13).ToArray())
-        Assert.Equal(antes + 1, FolioRen())
+        Assert.Equal(antes + 2, FolioRen())   ' one folio for the yield, one for the refused one
         ' A piece costs the recovered kilo (62.5) times its weight share: 62.5 * 5 / 10 = 31.25.
         Verifica("88", folio, "0", rep, 31.25D, "AR 1")
     End Sub
