@@ -71,12 +71,12 @@ Public Class JobTestsB
     ''' <summary>3. Insumos a porción: 6 kg of beef at 50 and 4 kg of pork at 20 (380.00) leave
     ''' p1; a recoverable above the 10 kg is refused, 8 kg become 40 burgers in p2; Guardar
     ''' stores the yield, its two documents, the burger's new cost and the policy, and hands
-    ''' report 5 to the report form.</summary>
+    ''' report 5 to the report form; typed again with the next yield folio taken, the yield is
+    ''' refused and gets no documents.</summary>
     <Fact>
     Public Sub IngredientsToPortionsIsRecordedAndSaved()
         Datos("86")
         Dim antes = FolioRen()
-        TestEnv.Exec("BDOpe", "DELETE FROM OpeRen WHERE OpeRen_Alo = '869'")
         Dim pasos As String() = Nothing, rep As String() = Nothing, tomado As String = Nothing, msgs As New List(Of String)
         TestEnv.Ui(Sub()
                        Dim menu = Entra("86")
@@ -118,6 +118,7 @@ Public Class JobTestsB
                                   TestEnv.ExpectMessage(msgs)
                                   TestEnv.Expect(Sub(r) r.Answer(DialogResult.OK))
                                   f.GuardarToolStripButton.PerformClick()
+                                  TestEnv.Exec("BDOpe", "DELETE FROM OpeRen WHERE OpeRen_Fol = @p0", tomado)
                               End Sub, Sub() menu.AltaInsumosAPorciónToolStripMenuItem.PerformClick())
                    End Sub)
         Assert.Equal({"El recuperable, debe ser menor al peso total", "El recuperable debe ser mayor a cero.", "2", "380.00", "10.0000", "2.0000", "20.0", "47.5000",

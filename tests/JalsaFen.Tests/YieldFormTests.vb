@@ -161,6 +161,7 @@ Public Class YieldFormTests
         Dim msgs As New List(Of String)
         TestEnv.ExpectMessage(msgs)
         Guardar(guardarBtn)
+        TestEnv.Exec("BDOpe", "DELETE FROM OpeRen WHERE OpeRen_Fol = @p0", tomado)
         Assert.StartsWith("Error al actualizar datos:", msgs.Single())
         Assert.Equal(0, CInt(TestEnv.Scalar("BDOpe", "SELECT COUNT(*) FROM OpeDoc WHERE OpeDoc_Fac = @p0", tomado)))
     End Sub
