@@ -207,7 +207,7 @@ Partial Public Class frmAnr_PorPeso
         strAld = txtAld.Text.Trim
         strTipRen = "1"
         Registrar_DocumentoRen()
-        ' A yield that could not be saved gets no stock documents.
+        ' Un rendimiento que no se pudo grabar no lleva documentos de inventario.
         If bolError = True Then Exit Sub
 
         'Grabando documento de Salida del insumo analizado

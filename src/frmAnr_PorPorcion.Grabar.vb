@@ -115,7 +115,7 @@ Partial Public Class frmAnr_PorPorcion
         strAld = txtAld.Text.Trim
         strTipRen = "0"
         Registrar_DocumentoRen()
-        ' A yield that could not be saved gets no stock documents.
+        ' Un rendimiento que no se pudo grabar no lleva documentos de inventario.
         If bolError = True Then Exit Sub
 
         'Grabando documento de Salida del insumo analizado
