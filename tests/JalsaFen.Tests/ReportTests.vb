@@ -205,18 +205,27 @@ Public Class ReportTests
         Assert.Empty(TestEnv.Unexpected)
     End Sub
 
-    <Fact>
-    Public Sub Labels()
-        Dim msgs As New List(Of String)
+    ''' <summary>Opens the document and prints its labels, porLinea (index of cmbEti) to a row, with the QR
+    ''' images written to carpeta; Yes to the confirmation. Returns the expiry date the document shows.</summary>
+    Private Function PrintLabels(porLinea As Integer, carpeta As String, msgs As List(Of String)) As String
+        Dim caducidad As String = Nothing
         TestEnv.Ui(Sub()
                        Dim f = OpenDocument()
-                       mPathBmp = IO.Path.GetTempPath()
+                       caducidad = f.dtpFecCad.Text
+                       mPathBmp = carpeta
                        mNombreComercial = "COMERCIAL Q"
-                       f.cmbEti.SelectedIndex = 0
+                       f.cmbEti.SelectedIndex = porLinea
                        TestEnv.ExpectMessage(msgs, DialogResult.Yes)
                        ExpectReport()
                        f.EtiquetasToolStripButton1.PerformClick()
                    End Sub)
+        Return caducidad
+    End Function
+
+    <Fact>
+    Public Sub Labels()
+        Dim msgs As New List(Of String)
+        PrintLabels(0, IO.Path.GetTempPath(), msgs)
         Assert.StartsWith("Está solicitando imprimir 3 etiquetas.", msgs(0))
         Assert.Equal({"981101", "981101", "981102"}, Column("aIns1"))
         Assert.Equal({"COMERCIAL Q", "COMERCIAL Q", "COMERCIAL Q"}, Column("aCom1"))
@@ -226,28 +235,13 @@ Public Class ReportTests
         Assert.Equal("EMPRESA DE PRUEBA", rpt.ParameterValue("NombreEmpresa"))
         Assert.Empty(TestEnv.Unexpected)
         ' Two labels a row: the second label of a row carries the expiry date too.
-        Dim caducidad As String = Nothing
-        TestEnv.Ui(Sub()
-                       Dim f = OpenDocument()
-                       caducidad = f.dtpFecCad.Text
-                       f.cmbEti.SelectedIndex = 1
-                       TestEnv.ExpectMessage(msgs, DialogResult.Yes)
-                       ExpectReport()
-                       f.EtiquetasToolStripButton1.PerformClick()
-                   End Sub)
+        Dim caducidad = PrintLabels(1, IO.Path.GetTempPath(), msgs)
         Assert.Equal({"981101", "981102"}, Column("aIns1"))
         Assert.Equal({"981101", ""}, Column("aIns2"))
         Assert.Equal({caducidad, ""}, Column("aFecCad2"))
         ' No QR image can be written and there is no fallback image: the labels still print, without images.
         rows = Nothing
-        TestEnv.Ui(Sub()
-                       Dim f = OpenDocument()
-                       mPathBmp = IO.Path.Combine(IO.Path.GetTempPath(), "sin-carpeta-q83") & IO.Path.DirectorySeparatorChar
-                       f.cmbEti.SelectedIndex = 0
-                       TestEnv.ExpectMessage(msgs, DialogResult.Yes)
-                       ExpectReport()
-                       f.EtiquetasToolStripButton1.PerformClick()
-                   End Sub)
+        PrintLabels(0, IO.Path.Combine(IO.Path.GetTempPath(), "sin-carpeta-q83") & IO.Path.DirectorySeparatorChar, msgs)
         Assert.Equal({"981101", "981101", "981102"}, Column("aIns1"))
         Assert.Empty(TestEnv.Unexpected)
     End Sub
